@@ -1,0 +1,56 @@
+Partial Class PressureBuild_SummaryPanel
+    Inherits QUASATOR_PrintableControl
+
+    Friend WithEvents tb_LF_25_inc As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents tb_RR_30_inc As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_LF_00_ratio As System.Windows.Forms.Label
+    Friend WithEvents tb_LF_35_inc As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents lb2_RR_40_ratio As System.Windows.Forms.Label
+    Friend WithEvents lb2_LR_40_ratio As System.Windows.Forms.Label
+    Friend WithEvents lb2_RF_40_ratio As System.Windows.Forms.Label
+    Friend WithEvents lb2_LF_40_ratio As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents tb_LR_25_inc As System.Windows.Forms.TextBox
+    Friend WithEvents Panel10 As System.Windows.Forms.Panel
+    Friend WithEvents lb2_RR_35_ratio As System.Windows.Forms.Label
+    Friend WithEvents lb2_LR_35_ratio As System.Windows.Forms.Label
+    Friend WithEvents lb2_RF_35_ratio As System.Windows.Forms.Label
+    Friend WithEvents lb2_LF_35_ratio As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents tb_RR_25_inc As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents tb_RF_35_inc As System.Windows.Forms.TextBox
+    Friend WithEvents tb_LR_35_inc As System.Windows.Forms.TextBox
+    Friend WithEvents tb_RR_35_inc As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents tb_LF_10_inc As System.Windows.Forms.TextBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents tb_LF_15_inc As System.Windows.Forms.TextBox
+    Friend WithEvents tb_RF_15_inc As System.Windows.Forms.TextBox
+    Friend WithEvents tb_LR_15_inc As System.Windows.Forms.TextBox
+    Friend WithEvents tb_RR_15_inc As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents tb_RF_10_inc As System.Windows.Forms.TextBox
+    Friend WithEvents tb_LR_10_inc As System.Windows.Forms.TextBox
+    Friend WithEvents tb_RR_10_inc As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents tb_RR_05_inc As System.Windows.Forms.TextBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents tb_LF_05_inc As System.Windows.Forms.TextBox
+    Friend WithEvents tb_RF_05_inc As System.Windows.Forms.TextBox
+    Friend WithEvents tb_LR_05_inc As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents tb_LF_40_inc As TextBox
+    Friend WithEvents Panel5 As Panel
+    Friend WithEvents tb_RF_40_inc As TextBox
+    Friend WithEvents tb_LR_40_inc As TextBox
+End Class
