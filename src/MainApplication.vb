@@ -81,11 +81,13 @@ Public Class MainApplication
 
 
     ''' <summary>
-    ''' Sets Cancel to False and always saves the autosave session and the preferences. It does not
-    ''' look at the exit question asked in MainApplication_FormClosing.
+    ''' Sets Cancel to False and, once the load has finished, saves the autosave session and the
+    ''' preferences. It does not look at the exit question asked in MainApplication_FormClosing.
     ''' </summary>
     Private Sub MainApplication_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         e.Cancel = False
+        ' Closed before the load finished (a refused licence): nothing was loaded, so nothing is saved.
+        If Not Initialized Then Return
 
         ' The session must be saved when closing.  
         mySession.SaveSessionFile(Autosave_FN)
@@ -710,6 +712,8 @@ Public Class MainApplication
     ''' </summary>
     Private Sub TS_DelTab_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TS_DelTab.Click
         tireMode.mnu_Templates_RemoveTab_Click(sender, e)
+        ' The status bar is rebuilt so it counts the tabs left.
+        tireMode.SetupStatusBar()
     End Sub
 
     ''' <summary>

@@ -17,6 +17,7 @@ Public Class AppFixture
         Main.tireMode.MdiParent = Main
         SettingsInstance().SetToDefaults()
         SettingsInstance().Update_Global()
+        GetType(MainApplication).GetField("Initialized", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Main, True)
         Tire_DB_Path = TiresDir
         Main.tireDB = TireDatabaseInstance
         Dim errmsg As String = ""

@@ -16,5 +16,16 @@ Namespace My
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.NorleLor.MainApplication
         End Sub
+
+        ''' <summary>
+        ''' A refused licence exits from inside MainApplication_Load, which disposes the main form;
+        ''' Mono then still shows it and throws. That run has simply ended.
+        ''' </summary>
+        Protected Overrides Sub OnRun()
+            Try
+                MyBase.OnRun()
+            Catch ex As ObjectDisposedException When Me.MainForm Is Nothing OrElse Me.MainForm.IsDisposed
+            End Try
+        End Sub
     End Class
 End Namespace
