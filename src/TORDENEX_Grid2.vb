@@ -774,8 +774,8 @@ Partial Public Class TORDENEX_Grid2
         Return Me
     End Function
     Private Sub TORDENEX_Grid2_Layout(ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles Me.Layout
-        ' Only a change to the grid's own bounds reruns layout.
-        If e.AffectedControl Is Me AndAlso e.AffectedProperty = "Bounds" Then
+        ' Only a change to the grid's own bounds reruns layout. Mono raises it with no affected control.
+        If (e.AffectedControl Is Me OrElse e.AffectedControl Is Nothing) AndAlso e.AffectedProperty = "Bounds" Then
             Me.ResizeGrid()
         End If
     End Sub

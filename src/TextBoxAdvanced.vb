@@ -239,8 +239,8 @@ Public Class TextBoxAdvanced
             MyBase.WndProc(m)
         End If
         ' After the normal paint, draw an edge over the whole window, including the non-client
-        ' border, through the window DC.
-        If m.Msg = WindowsMessages.WM_PAINT Then
+        ' border, through the window DC. That needs user32, which only Windows has.
+        If m.Msg = WindowsMessages.WM_PAINT AndAlso Environment.OSVersion.Platform = PlatformID.Win32NT Then
             MyBase.WndProc(m)
             Dim hDC As IntPtr
             hDC = GetWindowDC(Me.Handle)

@@ -664,22 +664,14 @@ Public Class TireModeForm
 
                         'shuffle the new tabpage to the next position
                         ResultsTabs.SuspendLayout()
-                        Dim addition As Integer = 1
                         ' The copy goes directly after the original, hence the +1.
                         Dim idxOrig As Integer = ResultsTabs.TabPages.IndexOf(tabpg) + 1
-                        Dim idxCopy As Integer = ResultsTabs.TabPages.IndexOf(newRP2)
 
-                        If idxOrig < idxCopy Then addition = -1
-
-                        ' The tabs between the copy and the target are shifted one place toward
-                        ' the copy, and the copy then goes into the gap. With A,B,C and A
-                        ' duplicated, the copy D sits at 3 and the target is 1, so the loop moves
-                        ' C to 3 and B to 2, giving A,D,B,C. When the original is last, the target
-                        ' equals the copy's index and the loop runs zero times.
-                        For ix As Integer = idxCopy To idxOrig - addition Step addition
-                            ResultsTabs.TabPages.Item(ix) = ResultsTabs.TabPages.Item(ix + addition)
-                        Next
-                        ResultsTabs.TabPages.Item(idxOrig) = newRP2
+                        ' Moving the copy shifts the tabs after the target one place on. With
+                        ' A,B,C and A duplicated, the copy D moves from 3 to 1, giving A,D,B,C.
+                        ' (Mono's TabPages.Item setter removes the page that stood at the index.)
+                        ResultsTabs.TabPages.Remove(newRP2)
+                        ResultsTabs.TabPages.Insert(idxOrig, newRP2)
                         ResultsTabs.ResumeLayout()
 
                     End If

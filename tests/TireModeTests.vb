@@ -271,4 +271,37 @@ Public Class TireModeTests
         Assert.NotNull(common.GetCurrentState())
         Assert.Equal(1, Find(Of TabControl)("ResultsTabs").TabCount)
     End Sub
+
+    <Fact>
+    Public Sub DuplicateTabPutsTheCopyAfterTheOriginalAndKeepsTheOthers()
+        tm.NewSession()
+        tm.ResultsTabs.TabPages(0).Text = "A"
+        tm.AddResultsPage("B")
+        tm.AddResultsPage("C")
+        Dim menu As ContextMenu = tm.mnu_TabDuplicatePage.GetContextMenu()
+        For Each source As String In {"A", "C"}
+            ' What showing the tab menu on that tab leaves behind.
+            GetType(ContextMenu).GetField("src_control", BindingFlags.NonPublic Or BindingFlags.Instance).
+                SetValue(menu, tm.ResultsTabs.TabPages.Cast(Of TabPage).First(Function(p) p.Text = source))
+            tm.mnu_TabDuplicatePage.PerformClick()
+        Next
+        Assert.Equal({"A", "A copy", "B", "C", "C copy"}, tm.ResultsTabs.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ResultsCellsFillTheirPage()
+        Dim grid As TORDENEX_Grid2 = tm.AddResultsPage("Sized").GridObject
+        grid.Parent.Size = New Size(1000, 800)
+        Dim cell As Control = grid.Controls.OfType(Of TORDENEX_Grid2Slot)().First()
+        Assert.True(cell.Width > 400 AndAlso cell.Height > 300, cell.Size.ToString())
+    End Sub
+
+    <Fact>
+    Public Sub ImagePropertiesSizeBoxesPaint()
+        Dim dlg As New SaveGraphProperties(Nothing, "Properties")
+        Dim box As TextBoxAdvanced = dlg.txt_Graph_Width
+        Dim paint As Message = Message.Create(box.Handle, TextBoxAdvanced.WindowsMessages.WM_PAINT, IntPtr.Zero, IntPtr.Zero)
+        GetType(TextBoxAdvanced).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {paint})
+        dlg.Dispose()
+    End Sub
 End Class
