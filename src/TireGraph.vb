@@ -797,6 +797,7 @@ Partial Public Class TireGraph
     combined = from.combined
     customRanges = CType(from.customRanges.Clone, TirePlotRanges)
     useCustomRanges = CType(from.useCustomRanges.Clone, Boolean())
+    _updateSubPtr = from._updateSubPtr
     deltaFz = from.deltaFz
     xMultiplier = from.xMultiplier
     yMultiplier = from.yMultiplier

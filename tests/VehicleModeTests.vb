@@ -119,6 +119,17 @@ Public Class VehicleModeTests
     End Sub
 
     <Fact>
+    Public Sub SinglePointCopiesOfTheLateralGraphDrawTheirCurves()
+        Dim grid As TORDENEX_Grid2 = Page(Analysis(3), "Single Point Summary - Cornering")
+        Dim copy As TireGraph = DirectCast(DirectCast(grid.GetPanel(2, 0).Contents, QUASATOR_GraphVisualization).graph, TireGraph)
+        ' The graph's paint calls UpdateSub first; the tab is not shown here.
+        copy.UpdateSub()
+        For w As Integer = 0 To 3
+            Assert.Equal(15.0, copy.Line(w).GetPoints().Last().x)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub InflationPressureFollowsTheTestedPressures()
         common.tGlobalMu(0) = 0.9
         common.GlobalMu(0) = 0.9
