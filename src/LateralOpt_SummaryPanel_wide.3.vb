@@ -194,6 +194,11 @@ Partial Public Class LateralOpt_SummaryPanel_wide : Inherits QUASATOR_PrintableC
 
         LocationLabel.Text = "Location: " & current.turnLocationName
 
+        ' Default vehicle values when none are set, as in LateralOpt_SummaryPanel
+        If common.vehicleInfo.agc = 0 Then common.vehicleInfo.agc = 52
+        If common.vehicleInfo.rearTrack = 0 Then common.vehicleInfo.rearTrack = 65
+        If common.vehicleInfo.vehicleWeight = 0 Then common.vehicleInfo.vehicleWeight = 3600
+        If common.vehicleInfo.wheelbase = 0 Then common.vehicleInfo.wheelbase = 110
         ' The four handlers are detached while the boxes are refilled from vehicleInfo. Otherwise
         ' each write would store the value back and could raise DataChanged from inside this
         ' refresh.

@@ -130,6 +130,15 @@ Public Class VehicleModeTests
     End Sub
 
     <Fact>
+    Public Sub GainsOpenedFirstUseTheDefaultVehicle()
+        vm.NewSession()
+        common.vehicleInfo = New CommonData.Vehicle_Info
+        Dim margin As Gains_PeratoGraph = DirectCast(Graphs(Page(Analysis(5), "Static Margin & Yaw Moment Gain"))(0), Gains_PeratoGraph)
+        Assert.Equal(110.0, common.vehicleInfo.wheelbase)
+        Assert.False(Double.IsNaN(margin(0).Value))
+    End Sub
+
+    <Fact>
     Public Sub InflationPressureFollowsTheTestedPressures()
         common.tGlobalMu(0) = 0.9
         common.GlobalMu(0) = 0.9
