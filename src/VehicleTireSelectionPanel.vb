@@ -284,32 +284,6 @@ Public Class VehicleTireSelectionPanel
     Private Sub clrPicker_ColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles clrPicker_RR.ColorChanged, clrPicker_RF.ColorChanged, clrPicker_LR.ColorChanged, clrPicker_LF.ColorChanged
         Dim clrPicker As TORDENEX_ColorPicker = sender
         Dim pref As Tireopt_Settings = Singletons.SettingsInstance
-        Dim msg As String = ""
-        Dim fname As String = ""
-
-        If (sender Is clrPicker_LF) Then
-            msg = common.GetTire(0).ToString
-            fname = "C:\LF_Tire.txt"
-        End If
-        If (sender Is clrPicker_RF) Then
-            msg = common.GetTire(1).ToString
-            fname = "C:\RF_Tire.txt"
-        End If
-        If (sender Is clrPicker_LR) Then
-            msg = common.GetTire(2).ToString
-            fname = "C:\LR_Tire.txt"
-        End If
-        If (sender Is clrPicker_RR) Then
-            msg = common.GetTire(3).ToString
-            fname = "C:\RR_Tire.txt"
-        End If
-
-        If (msg <> "") Then
-            Dim sFile As New StreamWriter(fname)
-            sFile.WriteLine(msg)
-            sFile.Close()
-            RunProcess(fname)
-        End If
 
         Try
             ' Tag holds the position as text, "0" to "3", set in the designer. It is converted

@@ -139,6 +139,19 @@ Public Class VehicleModeTests
     End Sub
 
     <Fact>
+    Public Sub PositionColourRecoloursTheWheelsLines()
+        Dim lateral As TireGraph = DirectCast(Graphs(Page(Analysis(3), "Lateral"))(0), TireGraph)
+        Dim violet As Integer = Array.IndexOf(Plot.ColorNames, "Violet")
+        Try
+            vm.VM_Sidebar.VM_TirePanel.clrPicker_LF.ContextMenu.MenuItems(violet).PerformClick()
+            Assert.Equal(Plot.LineColor(violet), SettingsInstance().veh_positionColor(0))
+            Assert.Equal(Plot.LineColor(violet).ToArgb(), lateral.Line(0).Appearance.LineColor.ToArgb())
+        Finally
+            SettingsInstance().veh_positionColor(0) = Color.Red
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub InflationPressureFollowsTheTestedPressures()
         common.tGlobalMu(0) = 0.9
         common.GlobalMu(0) = 0.9
