@@ -2996,14 +2996,14 @@ Public Class QUASATOR_GraphVisualization
             End If
             pressSelection.ComboBoxTirePosition.SelectedIndex = graph.Line(0).tireIndex 'Select the proper tire
             If pressSelection.ShowDialog = DialogResult.OK Then
-                ' With Apply To All Tabs set, only tabs whose title contains both "Crew " and "3"
-                ' are changed, and each tab's first control must be a grid. Every graph changed
-                ' there shares this one PressureSelectionForm.
+                ' With Apply To All Tabs set, the graphs with curve fits on tabs whose title
+                ' contains "Crew " are changed, and each tab's first control must be a grid. Every
+                ' graph changed there shares this one PressureSelectionForm.
                 If pressSelection.CheckBoxApplyToAllTabs.Checked Then
                     For Each t As TabPage In myMain.vehicleMode.ResultsTabs.TabPages
-                        If Not t.Text.IndexOf("Crew ") = -1 And Not t.Text.IndexOf("3") = -1 Then
+                        If Not t.Text.IndexOf("Crew ") = -1 Then
                             For loopIndex As Integer = 0 To CType(t.Controls(0), TORDENEX_Grid2).slotLength - 1
-                                If TypeOf CType(t.Controls(0), TORDENEX_Grid2).Slots(loopIndex).Contents Is QUASATOR_GraphVisualization Then
+                                If TypeOf CType(t.Controls(0), TORDENEX_Grid2).Slots(loopIndex).Contents Is QUASATOR_GraphVisualization AndAlso CType(CType(t.Controls(0), TORDENEX_Grid2).Slots(loopIndex).Contents, QUASATOR_GraphVisualization).AnyCurveFitLines() Then
                                     With CType(CType(t.Controls(0), TORDENEX_Grid2).Slots(loopIndex).Contents, QUASATOR_GraphVisualization)
                                         .pressSelection = pressSelection
 
@@ -3056,9 +3056,9 @@ Public Class QUASATOR_GraphVisualization
                 If pressSelection.ShowDialog = DialogResult.OK Then
                     If pressSelection.CheckBoxApplyToAllTabs.Checked Then
                         For Each t As TabPage In myMain.vehicleMode.ResultsTabs.TabPages
-                            If Not t.Text.IndexOf("Crew ") = -1 And Not t.Text.IndexOf("3") = -1 Then
+                            If Not t.Text.IndexOf("Crew ") = -1 Then
                                 For loopIndex As Integer = 0 To CType(t.Controls(0), TORDENEX_Grid2).slotLength - 1
-                                    If TypeOf CType(t.Controls(0), TORDENEX_Grid2).Slots(loopIndex).Contents Is QUASATOR_GraphVisualization Then
+                                    If TypeOf CType(t.Controls(0), TORDENEX_Grid2).Slots(loopIndex).Contents Is QUASATOR_GraphVisualization AndAlso CType(CType(t.Controls(0), TORDENEX_Grid2).Slots(loopIndex).Contents, QUASATOR_GraphVisualization).AnyCurveFitLines() Then
                                         With CType(CType(t.Controls(0), TORDENEX_Grid2).Slots(loopIndex).Contents, QUASATOR_GraphVisualization)
                                             .pressSelection = pressSelection
                                             setupPointSelect(CType(CType(t.Controls(0), TORDENEX_Grid2).Slots(loopIndex).Contents, QUASATOR_GraphVisualization))

@@ -3370,7 +3370,8 @@ Public Class Plot_XY
                                             End If
                                         End If
                                     Else
-                                        If Not CType(graph, TireGraph)(1).IndexOf("User Selected Pressures") = -1 Then
+                                        ' Curve fits of an all-points graph come here too; they leave its title alone.
+                                        If Not CType(graph, TireGraph).isAllPoints And Not CType(graph, TireGraph)(1).IndexOf("User Selected Pressures") = -1 Then
                                             CType(graph, TireGraph)(1) = CType(graph, TireGraph)(1).Replace("User Selected Pressures", "All Pressures Selected")
                                         End If
                                         ' Outside all-points mode the line's own marker style

@@ -152,6 +152,18 @@ Public Class VehicleModeTests
     End Sub
 
     <Fact>
+    Public Sub SelectedPressuresRetitleTheCurveFitGraph()
+        Dim vis As QUASATOR_GraphVisualization = DirectCast(Page(Analysis(0), "Crew Comb. 1").GetPanel(0, 1).Contents, QUASATOR_GraphVisualization)
+        vis.mnuThirdOrderOne.PerformClick()
+        ' What Accept leads to in mnuUserSelectedPressures_Click, with the lowest LF pressure off.
+        vis.pressSelection = New PressureSelectionForm(common.tires, 0)
+        vis.pressSelection.lfChecks(0) = False
+        GetType(QUASATOR_GraphVisualization).GetMethod("setupPointSelect", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vis, {vis, True})
+        vis.DrawToBitmap(New Bitmap(vis.Width, vis.Height), vis.ClientRectangle)
+        Assert.Contains("User Selected Pressures", DirectCast(vis.graph, TireGraph)(1))
+    End Sub
+
+    <Fact>
     Public Sub InflationPressureFollowsTheTestedPressures()
         common.tGlobalMu(0) = 0.9
         common.GlobalMu(0) = 0.9
