@@ -566,10 +566,11 @@ Public Class Tireopt_Settings
             needToClearTireMode = Singletons.myMain.tireMode.CommonDataObject.HaveTires
             needToClearVehicleMode = Singletons.myMain.vehicleMode.CommonDataObject.HaveTires
 
-            ' Or, not OrElse: all three comparisons always run, which is harmless here.
+            ' Only the entry of the database type in use counts: the folder in folder mode, the
+            ' file in file mode.
             needToChangePath = (oldUseTireDBPath <> PrefDialog.Prefs.Use_Tire_DB_Path) Or
-                (oldTireDbPath <> PrefDialog.Prefs.Tire_DbPath) Or
-                (oldTireDbFile <> PrefDialog.Prefs.Tire_DbFile)
+                (PrefDialog.Prefs.Use_Tire_DB_Path And oldTireDbPath <> PrefDialog.Prefs.Tire_DbPath) Or
+                (Not PrefDialog.Prefs.Use_Tire_DB_Path And oldTireDbFile <> PrefDialog.Prefs.Tire_DbFile)
 
             If needToChangePath Then RetCode = 2
 
