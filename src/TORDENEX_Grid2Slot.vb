@@ -31,6 +31,8 @@ Partial Public Class TORDENEX_Grid2Slot
         ' Lets the panel take focus through Select() on click and in WndProc.
         SetStyle(ControlStyles.Selectable, True)
         AutoScroll = False
+        ' Takes graphs dragged from other cells; without it DragOver and DragDrop are never raised.
+        AllowDrop = True
 
     End Sub
 

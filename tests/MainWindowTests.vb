@@ -13,6 +13,19 @@ Public Class MainWindowTests
         Return Path.Combine(Path.GetTempPath(), "norlelor-" & Guid.NewGuid().ToString("N") & ext)
     End Function
 
+    ''' <summary>
+    ''' A lateral force graph of the first shipped tire, made as the definition dialog makes it.
+    ''' </summary>
+    Private Function NewGraph() As QUASATOR_GraphVisualization
+        Dim cd As CommonData = app.Main.tireMode.CommonDataObject
+        cd.SetTire(0, app.Main.tireDB.tires(0)(0), 0)
+        Dim dlg As New TireModeGraphProperties
+        dlg.SetGraph(cd, Nothing)
+        dlg.cbo_XAxis.SelectedIndex = 0
+        dlg.cbo_YAxis.SelectedIndex = 0
+        Return New QUASATOR_GraphVisualization(dlg.GetGraph())
+    End Function
+
     <Fact>
     Public Sub SavedSessionReopensWithTiresStatesPagesAndMu()
         Dim fn As String = TempFile(".quasator")
@@ -99,6 +112,24 @@ Public Class MainWindowTests
         File.Delete(fn)
         Assert.Single(lines)
         Assert.StartsWith("Flat" & vbTab, lines(0))
+    End Sub
+
+    <Fact>
+    Public Sub GraphDroppedWithTheRightButtonIsCopiedToTheCell()
+        Dim grid As TORDENEX_Grid2 = app.Main.tireMode.AddResultsPage("Drop").GridObject
+        grid.Slots(0).Contents = NewGraph()
+        ' Drag events go to the innermost control under the pointer that accepts drops.
+        Dim target As Control = grid.Slots(1)
+        While Not target.AllowDrop
+            target = target.Parent
+        End While
+        ' KeyState 2: the right button, whose drag offers Copy only.
+        Dim e As New DragEventArgs(New DataObject(grid.Slots(0)), 2, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+        For Each raise As String In {"OnDragOver", "OnDragDrop"}
+            GetType(Control).GetMethod(raise, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})
+        Next
+        Assert.IsType(Of QUASATOR_GraphVisualization)(grid.Slots(1).Contents)
+        Assert.NotSame(grid.Slots(0).Contents, grid.Slots(1).Contents)
     End Sub
 
     <Fact>
