@@ -537,11 +537,10 @@ Public Class QUASATOR_GraphVisualization
     Public Property Appearances As QUASATOR_LineAppearanceInterface()
         Set(value As QUASATOR_LineAppearanceInterface())
             ' Copies colour, width and marker settings pairwise up to the shorter of the two
-            ' lengths; extra entries on either side are ignored. Each line's appearance must be a
-            ' Tireopt_LineAppearance, or the cast throws.
+            ' lengths; extra entries on either side are ignored.
             If graph IsNot Nothing And value IsNot Nothing Then
                 For i As Integer = 0 To Math.Min(graph.LineCount, value.Length) - 1
-                    CType(graph.Line(i).Appearance, Tireopt_LineAppearance).CopyLineColor(value(i))
+                    graph.Line(i).Appearance.LineColor = value(i).LineColor
                     graph.Line(i).Appearance.LineWidth = value(i).LineWidth
                     graph.Line(i).Appearance.MarkerSize = value(i).MarkerSize
                     graph.Line(i).Appearance.MarkerType = value(i).MarkerType

@@ -133,6 +133,18 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub AppearancesTypedInThePropertyEditorRestyleTheLine()
+        Dim vis As QUASATOR_GraphVisualization = NewGraph()
+        Dim pd As PropertyDescriptor = TypeDescriptor.GetProperties(vis)("Appearances")
+        pd.SetValue(vis, pd.Converter.ConvertFromString("0,128,0,3,2,6;"))
+        Dim look As QUASATOR_LineAppearanceInterface = vis.GraphObject.Line(0).Appearance
+        Assert.Equal(Color.FromArgb(0, 128, 0).ToArgb(), look.LineColor.ToArgb())
+        Assert.Equal(3, look.LineWidth)
+        Assert.Equal(2, CInt(look.MarkerType))
+        Assert.Equal(6, look.MarkerSize)
+    End Sub
+
+    <Fact>
     Public Sub FirstStartLoadsTheShippedDefaultSession()
         Assert.NotNull(mySession.LoadSession(Util.GetAppPath() & "\Session\DefaultSession.quasator"))
         Dim cd As CommonData = app.Main.tireMode.CommonDataObject
