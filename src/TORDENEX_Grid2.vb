@@ -933,16 +933,16 @@ Partial Public Class TORDENEX_Grid2
             Dim rect As Rectangle = New Rectangle(e.MarginBounds.X - 6, e.MarginBounds.Y - 8, e.MarginBounds.Width + 6, e.MarginBounds.Height)
             Dim printevent As PrintPageEventArgs = New PrintPageEventArgs(e.Graphics, rect, e.PageBounds, e.PageSettings)
             'for lateral opt print summary: print header/footer and customize margins
-            If Me.Slots(0).Controls(0).Name = "LateralOpt_SummaryPanel" Then
+            If Me.Slots(0).Contents?.Name = "LateralOpt_SummaryPanel" Then
                 rect = New Rectangle(e.MarginBounds.X - 6, e.MarginBounds.Y - 20, e.MarginBounds.Width + 6, e.MarginBounds.Height - 20)
                 printevent = New PrintPageEventArgs(e.Graphics, rect, e.PageBounds, e.PageSettings)
                 QUASATOR_Printing.PrintHeaderFooter(printevent, True, False)
                 ' Adding header and footer for Gains Page.
-            ElseIf Me.Slots(0).Controls(0).Name = "Gains_SummaryPage" Then
+            ElseIf Me.Slots(0).Contents?.Name = "Gains_SummaryPage" Then
                 rect = New Rectangle(e.MarginBounds.X - 85, e.MarginBounds.Y, e.MarginBounds.Width + 75, e.MarginBounds.Height)
                 printevent = New PrintPageEventArgs(e.Graphics, rect, e.PageBounds, e.PageSettings)
                 QUASATOR_Printing.PrintHeaderFooter(printevent, False, True)
-            ElseIf Me.Slots(0).Controls(0).Name = "PressureBuild_SummaryPanel" Then
+            ElseIf Me.Slots(0).Contents?.Name = "PressureBuild_SummaryPanel" Then
                 rect = New Rectangle(e.MarginBounds.X - 40, e.MarginBounds.Y - 25, e.MarginBounds.Width + 60, e.MarginBounds.Height + 40)
                 printevent = New PrintPageEventArgs(e.Graphics, rect, e.PageBounds, e.PageSettings)
                 QUASATOR_Printing.PrintHeaderFooter(printevent)

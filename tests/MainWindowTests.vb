@@ -145,6 +145,29 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub PageWithAnEmptyFirstCellPrintsItsGraph()
+        Dim grid As TORDENEX_Grid2 = app.Main.tireMode.AddResultsPage("Print").GridObject
+        grid.Slots(1).Contents = NewGraph()
+        Dim boxes As New List(Of String)
+        Using bmp As New Bitmap(850, 1100), g As Graphics = Graphics.FromImage(bmp), guard As New Timer With {.Interval = 500}
+            ' A failing page reports in a message box: close it, so that the test fails and CI goes on.
+            AddHandler guard.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                           boxes.Add(f.Text)
+                                           f.Close()
+                                       Next
+                                   End Sub
+            guard.Start()
+            g.Clear(Color.White)
+            GetType(TORDENEX_Grid2).GetMethod("_pDocument_PrintPage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid,
+                {grid.PrintDocument, New Printing.PrintPageEventArgs(g, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), grid.PrintDocument.DefaultPageSettings)})
+            Assert.Empty(boxes)
+            ' The graph of the second cell is drawn in the right half of the first row.
+            Assert.Contains(Enumerable.Range(450, 250), Function(x) Enumerable.Range(200, 250).Any(Function(y) bmp.GetPixel(x, y).ToArgb() <> Color.White.ToArgb()))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FirstStartLoadsTheShippedDefaultSession()
         Assert.NotNull(mySession.LoadSession(Util.GetAppPath() & "\Session\DefaultSession.quasator"))
         Dim cd As CommonData = app.Main.tireMode.CommonDataObject
