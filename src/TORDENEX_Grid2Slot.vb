@@ -392,7 +392,9 @@ Partial Public Class TORDENEX_Grid2Slot
             e.Effect = DragDropEffects.Link
         ElseIf ((e.KeyState And 4) = 4 And (e.AllowedEffect And DragDropEffects.Move) = DragDropEffects.Move) Then
             e.Effect = DragDropEffects.Move
-        ElseIf ((e.KeyState And 2) = 2 And (e.AllowedEffect And DragDropEffects.Copy) = DragDropEffects.Copy) Then
+        ElseIf (((e.KeyState And 2) = 2 Or (e.AllowedEffect And DragDropEffects.Move) = DragDropEffects.None) And (e.AllowedEffect And DragDropEffects.Copy) = DragDropEffects.Copy) Then
+            ' Mono sends KeyState 0 while dragging, so a drag that offers Copy alone (the right
+            ' button's) copies as well.
             ' Copy is allowed only onto an empty slot or onto contents implementing IDisposable,
             ' because the drop disposes the contents being replaced.
             If Contents Is Nothing OrElse Contents.GetType.GetInterface(GetType(IDisposable).Name) Is Nothing = False Then

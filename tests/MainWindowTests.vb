@@ -123,13 +123,23 @@ Public Class MainWindowTests
         While Not target.AllowDrop
             target = target.Parent
         End While
-        ' KeyState 2: the right button, whose drag offers Copy only.
-        Dim e As New DragEventArgs(New DataObject(grid.Slots(0)), 2, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+        ' The right button's drag offers Copy only; Mono sends KeyState 0.
+        Dim e As New DragEventArgs(New DataObject(grid.Slots(0)), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
         For Each raise As String In {"OnDragOver", "OnDragDrop"}
             GetType(Control).GetMethod(raise, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})
         Next
         Assert.IsType(Of QUASATOR_GraphVisualization)(grid.Slots(1).Contents)
         Assert.NotSame(grid.Slots(0).Contents, grid.Slots(1).Contents)
+    End Sub
+
+    <Fact>
+    Public Sub ResultsTabsAndSidebarFitTheModeForm()
+        For Each f As Form In {app.Main.tireMode, app.Main.vehicleMode}
+            Dim tabs As Control = f.Controls("ResultsTabs")
+            Assert.Equal(f.ClientSize.Width, tabs.Right)
+            Assert.Equal(f.ClientSize.Height, tabs.Bottom)
+            Assert.Equal(f.ClientSize.Height, f.Controls.Cast(Of Control).Single(Function(c) c.Dock = DockStyle.Left).Height)
+        Next
     End Sub
 
     <Fact>
