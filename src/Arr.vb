@@ -103,7 +103,7 @@ Public Class Arr
       '=============================================================
       Public Shared Sub Set_Cols(ByRef Dbl() As Double, iLeft As Integer, iRight As Integer, ByRef From_Dbl() As Double)
          Dim i As Integer, sErr As String
-         If (iLeft < 0) Or (iLeft > iRight) Or (iRight - iLeft >= UBound(From_Dbl)) Then sErr = String.Format("Set_Cols({0},{1},...)  bad range > array size {2}", iLeft, iRight, 1 + UBound(From_Dbl))
+         If (iLeft < 0) Or (iLeft > iRight) Or (iRight - iLeft > UBound(From_Dbl)) Then sErr = String.Format("Set_Cols({0},{1},...)  bad range > array size {2}", iLeft, iRight, 1 + UBound(From_Dbl)) : Throw New System.ArgumentException(sErr)
          ' ReDim Preserve grows Dbl so that index iRight exists and keeps the existing values. A
          ' Nothing Dbl fails at UBound before this point.
          If iRight > UBound(Dbl) Then ReDim Preserve Dbl(iRight)
@@ -117,11 +117,11 @@ Public Class Arr
       '=============================================================
       Public Shared Function Add(ByRef V1() As Double, ByRef V2() As Double) As Double()
          Dim i As Integer, VRet() As Double, sErr As String
-         ' The result takes V1's length. If the lengths differ it is returned all zeros, because
-         ' no element is written.
+         ' The result takes V1's length. If the lengths differ an ArgumentException is thrown.
          ReDim VRet(UBound(V1))
          If UBound(V1) <> UBound(V2) Then
             sErr = String.Format("Add Array1 size {0} <> Array2 size {1}", 1 + UBound(V1), 1 + UBound(V2))
+            Throw New System.ArgumentException(sErr)
          Else
             For i = 0 To UBound(V1) : VRet(i) = V1(i) + V2(i) : Next i
          End If
@@ -142,10 +142,11 @@ Public Class Arr
 
       Public Shared Function Mult(ByRef V1() As Double, ByRef V2() As Double) As Double()
          Dim i As Integer, VRet() As Double, sErr As String
-         ' As in Add, lengths that differ give V1's length filled with zeros.
+         ' As in Add, lengths that differ throw an ArgumentException.
          ReDim VRet(UBound(V1))
          If UBound(V1) <> UBound(V2) Then
             sErr = String.Format("Mult Array1 size {0} <> Array2 size {1}", 1 + UBound(V1), 1 + UBound(V2))
+            Throw New System.ArgumentException(sErr)
          Else
             For i = 0 To UBound(V1) : VRet(i) = V1(i) * V2(i) : Next i
          End If
@@ -166,10 +167,11 @@ Public Class Arr
 
       Public Shared Function Div(ByRef V1() As Double, ByRef V2() As Double) As Double()
          Dim i As Integer, VRet() As Double, sErr As String
-         ' As in Add, lengths that differ give V1's length filled with zeros.
+         ' As in Add, lengths that differ throw an ArgumentException.
          ReDim VRet(UBound(V1))
          If UBound(V1) <> UBound(V2) Then
             sErr = String.Format("Div Array1 size {0} <> Array2 size {1}", 1 + UBound(V1), 1 + UBound(V2))
+            Throw New System.ArgumentException(sErr)
          Else
             ' Double division does not throw. x/0 gives plus or minus Infinity, and 0/0 gives NaN.
             For i = 0 To UBound(V1) : VRet(i) = V1(i) / V2(i) : Next i
@@ -193,10 +195,11 @@ Public Class Arr
 
       Public Shared Function Subt(ByRef V1() As Double, ByRef V2() As Double) As Double()
          Dim i As Integer, VRet() As Double, sErr As String
-         ' As in Add, lengths that differ give V1's length filled with zeros.
+         ' As in Add, lengths that differ throw an ArgumentException.
          ReDim VRet(UBound(V1))
          If UBound(V1) <> UBound(V2) Then
             sErr = String.Format("Subt Array1 size {0} <> Array2 size {1}", 1 + UBound(V1), 1 + UBound(V2))
+            Throw New System.ArgumentException(sErr)
          Else
             For i = 0 To UBound(V1) : VRet(i) = V1(i) - V2(i) : Next i
          End If
@@ -307,10 +310,10 @@ Public Class Arr
       Public Shared Function DotProd(ByRef V1() As Double, ByRef V2() As Double) As Double
          Dim i As Integer, VRet As Double, sErr As String
          VRet = 0
-         ' Lengths must match. Otherwise the result is 0, which cannot be told apart from a true
-         ' zero product.
+         ' Lengths must match. Otherwise an ArgumentException is thrown.
          If (UBound(V1) <> UBound(V2)) Then
             sErr = String.Format("DotProd Array1 size {0} <> Array2 size {1}", 1 + UBound(V1), 1 + UBound(V2))
+            Throw New System.ArgumentException(sErr)
          Else
             For i = 0 To UBound(V1) : VRet = VRet + V1(i) * V2(i) : Next i
          End If
@@ -319,9 +322,10 @@ Public Class Arr
 
       Public Shared Function Left(ByRef Dbl() As Double, sz As Integer) As Double()
          Dim i As Integer, VRet(sz - 1) As Double, sErr As String
-         ' When sz exceeds the length, the result keeps sz elements, all zero.
+         ' When sz exceeds the length, an ArgumentException is thrown.
          If sz > 1 + UBound(Dbl) Then
             sErr = String.Format("Left Dbl size {0} > array size {1}", sz, 1 + UBound(Dbl))
+            Throw New System.ArgumentException(sErr)
          Else
             For i = 0 To sz - 1 : VRet(i) = Dbl(i) : Next i
          End If
@@ -335,6 +339,7 @@ Public Class Arr
          iStart_ = UBound(Dbl) - sz + 1 ' start index pull
          If sz > 1 + UBound(Dbl) Then
             sErr = String.Format("Right Dbl size {0} > array size {1}", sz, 1 + UBound(Dbl))
+            Throw New System.ArgumentException(sErr)
          Else
             For i = 0 To sz - 1 : VRet(i) = Dbl(i + iStart_) : Next i
          End If
@@ -354,9 +359,10 @@ Public Class Arr
       End Function
 
       Public Shared Function Range(ByRef Dbl() As Double, iLeft As Integer, iRight As Integer) As Double()
-         Dim i As Integer, VRet(iRight - iLeft + 1) As Double, sErr As String
+         Dim i As Integer, VRet(iRight - iLeft) As Double, sErr As String
          If (iLeft < 0) Or (iLeft > UBound(Dbl)) Then
             sErr = String.Format("Range iLeft < 0 or > array size {0}", 1 + UBound(Dbl))
+            Throw New System.ArgumentException(sErr)
          Else
             For i = iLeft To iRight : VRet(i - iLeft) = Dbl(i) : Next i
          End If
