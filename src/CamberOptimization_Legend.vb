@@ -36,7 +36,9 @@ Public Class CamberOptimization_Legend
         Dim LegendTitle As String = "Delta From Peak Lateral Force (lbs)"
         Dim LegendFont As New Font("Microsoft Sans Serif", 10, FontStyle.Bold)
         Dim legendSize As SizeF = G.MeasureString(LegendTitle, LegendFont)
-        G.DrawString(LegendTitle, LegendFont, New SolidBrush(Color.Black), CInt(Rect.Width / 2 - legendSize.Width / 2), 4)
+        Using TitleBrush As New SolidBrush(Color.Black)
+            G.DrawString(LegendTitle, LegendFont, TitleBrush, CInt(Rect.Width / 2 - legendSize.Width / 2), 4)
+        End Using
 
         Dim marker_size As Integer = 26
         Dim marker_dimension As Integer = 5
@@ -63,7 +65,12 @@ Public Class CamberOptimization_Legend
             End If
         Next
 
+        G.Dispose()
+        LegendFont.Dispose()
+
+        Dim oldImage As Image = pBox.Image
         pBox.Image = B
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Public Overrides Sub Print_Draw(g As System.Drawing.Graphics, bounds As System.Drawing.Rectangle)
