@@ -82,7 +82,13 @@ Public Class CarPic
                 pic.BackColor = Color.Yellow
             End If
             ' add image
-            pic.Image = Image.FromFile(CarPicFNs(i)).GetThumbnailImage(60, 150, Nothing, IntPtr.Zero)
+            Try
+                Using fullImage As Image = Image.FromFile(CarPicFNs(i))
+                    pic.Image = fullImage.GetThumbnailImage(60, 150, Nothing, IntPtr.Zero)
+                End Using
+            Catch ex As Exception
+                pic.Image = Nothing
+            End Try
             pic.SizeMode = PictureBoxSizeMode.AutoSize
             ' setup location of picturebox
 
@@ -161,7 +167,7 @@ Public Class CarPic
 
     End Sub
     Private Sub btn_Browse_Click(sender As Object, e As EventArgs) Handles btn_Browse.Click
-        Dim openFileDialog1 As New OpenFileDialog
+        Using openFileDialog1 As New OpenFileDialog
         openFileDialog1.InitialDirectory = CarPicPath
         openFileDialog1.RestoreDirectory = True
         openFileDialog1.FileName = SettingsInstance.CarPic_FN
@@ -172,6 +178,7 @@ Public Class CarPic
         End If
 
         SettingsInstance.CarPic_FN = openFileDialog1.FileName
+        End Using
         Update_CarPic_Path()
         Delete_PictureBoxes()
         If Update_CarPicFNs(CarPicPath) = False Then
@@ -184,9 +191,14 @@ Public Class CarPic
     Private Sub Delete_PictureBoxes()
         ' The list is copied first because removing controls while enumerating the live collection
         ' would disturb the loop.
+        index = -1
         For Each Ctrl As Control In Controls.Cast(Of Control)().ToList()
             If Ctrl.GetType().Name = "PictureBox" Then
                 Controls.Remove(Ctrl)
+                If DirectCast(Ctrl, PictureBox).Image IsNot Nothing Then
+                    DirectCast(Ctrl, PictureBox).Image.Dispose()
+                End If
+                Ctrl.Dispose()
             End If
         Next
     End Sub
