@@ -483,16 +483,17 @@ Imports System.Windows.Forms
     End Function
 
     ''' <summary>
-    ''' References are shared with newData, not cloned. compPressures, tireGlobalMu, universalMu and
-    ''' events keep this object's values.
+    ''' References are shared with newData, not cloned. tireGlobalMu, universalMu and events keep
+    ''' this object's values.
     ''' </summary>
     Sub SetTo(ByVal newData As CommonData)
         vehicleStates = newData.vehicleStates
         currentStateIndex = newData.currentStateIndex
         tires = newData.tires
         compTires = newData.compTires
+        compPressures = newData.compPressures
         pressures = newData.pressures
-        tireDatabase = newData.tireDatabase
+        If newData.tireDatabase Is Nothing Then tireDatabase = Nothing Else SetTireDatabase(newData.tireDatabase)
         overlayMode = newData.overlayMode
         overlayState = newData.overlayState
         vehicleInfo = newData.vehicleInfo
