@@ -358,7 +358,7 @@ Public Class CurveFitLine
                 ElseIf parentGraph.YAxisType = QUASATOR_YAxisType.LoadedRadius Or parentGraph.YAxisType = QUASATOR_YAxisType.SpringRate Then
                     YScale = 1
                 End If
-                yArray = YValues(xdata, pPoints, order, YScale)
+                yArray = YValues(xdata, pPoints, order + 1, YScale)
             Else
 
                 ' Any order other than 2 or 3 is drawn as a straight line.
