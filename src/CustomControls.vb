@@ -56,6 +56,7 @@ Public Class TORDENEX_ColorMenuItem
         Dim br As Drawing.Brush = New Drawing.SolidBrush(Me.c)
 
         g.FillRectangle(br, r)
+        br.Dispose()
         g.DrawString(mnu.Text, Me.f, Drawing.Brushes.Black, pt)
 
     End Sub
@@ -127,7 +128,9 @@ Public Class TORDENEX_ColorSelect_ListItem
         pt.X = rec.Location.X + rec.Width + 2
         pt.Y = rec.Location.Y + 2
 
-        e.Graphics.FillRectangle(New SolidBrush(currentColor), rec)
+        Using br As New SolidBrush(currentColor)
+            e.Graphics.FillRectangle(br, rec)
+        End Using
         e.Graphics.DrawRectangle(Pens.Black, rec)
         e.Graphics.DrawString(Me.ToString, mFont, Brushes.Black, pt.X, pt.Y)
 
