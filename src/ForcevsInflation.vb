@@ -237,8 +237,8 @@ Public Class ForcevsInflation
 
             Dim legend As New QUASATOR_GraphLegend(graph, 0)
             legend.LineLength = 16
-            gvis.View.XRange.Min = "-2"
-            gvis.View.XRange.Max = "6"
+            gvis.View.XRange.Min = "-10"
+            gvis.View.XRange.Max = "10"
             gvis.ShowLegend(True)
         Next
 
