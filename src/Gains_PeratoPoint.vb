@@ -116,7 +116,7 @@ Public Class Gains_PeratoPoint
         Get
             ' The value is recomputed whenever the point is dirty. CalculateValue also renames the
             ' point, so Name shows the latest value only after Value has been read.
-            If _dirty Then _value = CalculateValue()
+            If _dirty Then _value = CalculateValue() : _dirty = False
             Return _value
         End Get
     End Property
