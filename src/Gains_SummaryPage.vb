@@ -37,11 +37,12 @@ Public Class Gains_SummaryPage
             Return common
         End Get
         Set(ByVal Value As CommonData)
+            If common IsNot Nothing Then RemoveHandler common.events.DataChangedEvent, AddressOf UpdateHandler
             common = Value
             UpdateDisplay()
-            ' Each assignment subscribes UpdateHandler, so the page refreshes whenever the data
-            ' raises DataChangedEvent.
-            AddHandler common.events.DataChangedEvent, AddressOf UpdateHandler
+            ' Each assignment moves the UpdateHandler subscription to the new data, so the page
+            ' refreshes whenever the current data raises DataChangedEvent.
+            If common IsNot Nothing Then AddHandler common.events.DataChangedEvent, AddressOf UpdateHandler
         End Set
     End Property
 
