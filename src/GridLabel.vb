@@ -33,11 +33,13 @@ Public Class GridLabel
         Dim sf As New StringFormat
         sf.Alignment = StringAlignment.Center
         g.DrawString(Me.Text, Me.Font, Brushes.Black, New RectangleF(bounds.X, bounds.Y, bounds.Width, bounds.Height), sf)
+        sf.Dispose()
     End Sub
 
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
         Dim sf As New StringFormat
         sf.Alignment = StringAlignment.Center
         e.Graphics.DrawString(Me.Text, Me.Font, Brushes.Black, New RectangleF(0, 0, Me.Width, Me.Height), sf)
+        sf.Dispose()
     End Sub
 End Class
