@@ -8,8 +8,11 @@ Partial Public Class LateralOpt_SummaryPanel
             Return common
         End Get
         Set(ByVal value As CommonData)
-            ' Each assignment adds another DataChangedEvent handler. Assigning the same object
-            ' twice makes UpdateDisplay run twice per event.
+            ' The handler on the previous object is removed before the new one is attached, so
+            ' each event runs UpdateDisplay once.
+            If common IsNot Nothing Then
+                RemoveHandler common.events.DataChangedEvent, AddressOf UpdateHandler
+            End If
             common = value
             UpdateDisplay()
             If common IsNot Nothing Then
@@ -191,7 +194,7 @@ Partial Public Class LateralOpt_SummaryPanel
         If common Is Nothing Then Return
         suspendUpdating = True
         Dim cs As StateVariables_Double = common.GetCurrentState
-        If cs Is Nothing Then Return
+        If cs Is Nothing Then suspendUpdating = False : Return
 
         Dim tempValue As Double
         Dim tempTire As TA_Tire
@@ -236,7 +239,7 @@ Partial Public Class LateralOpt_SummaryPanel
                     If j = 0 And i = 2 Then
                         Dim myVar As Double = CDbl(variableDisplay(j)(i).Text)
                         myVar *= -1
-                        variableDisplay(j)(i).Text = myVar.ToString
+                        variableDisplay(j)(i).Text = myVar.ToString("0.00")
                     End If
                     If j = 2 And i = 2 Then
                         Dim mmVar As Double = CDbl(variableDisplay(j)(i).Text)
@@ -618,11 +621,14 @@ Partial Public Class LateralOpt_SummaryPanel
         Dim bracePtA1 As Double = common.vehicleInfo.agc / 12 * (-tempValues(0) - tempValues(1)) - (common.vehicleInfo.wheelbase - common.vehicleInfo.agc) / 12 * (-tempValues(2) - tempValues(3))
         ' Steer response and stability factor use the per-degree values from the loop above, with
         ' wheelbase and agc divided by 12 to turn inches into feet. With no tires, every
-        ' tempValues entry is 0, so bracePtA is 0 and these quotients become NaN or infinity.
+        ' tempValues entry is 0, so bracePtA is 0 and these quotients, NaN or infinity, are shown
+        ' as 0.
         Dim firstBrace As Double = -1 / (common.vehicleInfo.wheelbase / 12) * ((common.vehicleInfo.agc / 12 * (-tempValues(0) - tempValues(1)) - (common.vehicleInfo.wheelbase - common.vehicleInfo.agc) / 12 * (-tempValues(2) - tempValues(3))) / bracePtA)
         ' 32.174 is g in ft/s², so vehicleWeight / 32.174 turns pounds into slugs; for example
         ' 3600 / 32.174 is about 111.9.
         Dim secondBrace As Double = common.vehicleInfo.vehicleWeight / 32.174 / (common.vehicleInfo.wheelbase / 12) * (bracePtA1 / (-1 * bracePtA) / (fxLocXWesh - bracePtA1 / bracePtA * bracePtB))
+        Util.Is_Infin_NaN(firstBrace, Nothing, 0)
+        Util.Is_Infin_NaN(secondBrace, Nothing, 0)
 
         StabilityFactor.Text = Util.dFormat(secondBrace, 3, 0)
         SteerResponse.Text = firstBrace.ToString("0.00")
@@ -670,6 +676,12 @@ Partial Public Class LateralOpt_SummaryPanel
     End Sub
     Public Sub UpdateHandler(ByVal sender As CommonData)
         UpdateDisplay()
+    End Sub
+
+    Private Sub LateralOpt_SummaryPanel_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If common IsNot Nothing Then
+            RemoveHandler common.events.DataChangedEvent, AddressOf UpdateHandler
+        End If
     End Sub
 
     ''' <summary>
