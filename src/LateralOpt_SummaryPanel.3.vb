@@ -148,6 +148,7 @@ Partial Public Class LateralOpt_SummaryPanel
             ' FileClose at the end releases the number and flushes the output.
             Dim filewriter2 = FreeFile()
             FileOpen(filewriter2, filepath, OpenMode.Output)
+            Try
             PrintLine(filewriter2, "Experiment Name:," + filename)
             PrintLine(filewriter2, "V Factors:")
             PrintLine(filewriter2, "Tire States:")
@@ -177,7 +178,7 @@ Partial Public Class LateralOpt_SummaryPanel
             ' Columns are positional, so header and data rows must list the labels in the same
             ' order.
             PrintLine(filewriter2, "Responses,Static Margin,Front Lat %,Yaw,Steer Response,YawMomentReserve,Understeer")
-            PrintLine(filewriter2, ", " + StabilityFactor.Text + ", " + YawMoment.Text + ", " + SteerResponse.Text + "," + YawMomentReserve.Text + "," + UndersteerCoeff.Text)
+            PrintLine(filewriter2, ", " + StabilityFactor.Text + ", , " + YawMoment.Text + ", " + SteerResponse.Text + "," + YawMomentReserve.Text + "," + UndersteerCoeff.Text)
 
             PrintLine(filewriter2, "Chasis Inputs,Vehicle Weight,a (in),Wheelbase,Rear Track")
 
@@ -205,7 +206,9 @@ Partial Public Class LateralOpt_SummaryPanel
 
 
 
-            FileClose(filewriter2)
+            Finally
+                FileClose(filewriter2)
+            End Try
         End If
     End Sub
 
