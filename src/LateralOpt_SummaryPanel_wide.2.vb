@@ -20,6 +20,9 @@ Partial Public Class LateralOpt_SummaryPanel_wide
             Return common
         End Get
         Set(ByVal value As CommonData)
+            If common IsNot Nothing Then
+                RemoveHandler common.events.DataChangedEvent, AddressOf UpdateHandler
+            End If
             common = value
             UpdateDisplay()
             If common IsNot Nothing Then
@@ -84,6 +87,12 @@ Partial Public Class LateralOpt_SummaryPanel_wide
 
         CommonDataObject = cdata
 
+    End Sub
+
+    Private Sub LateralOpt_SummaryPanel_wide_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If common IsNot Nothing Then
+            RemoveHandler common.events.DataChangedEvent, AddressOf UpdateHandler
+        End If
     End Sub
 
 
