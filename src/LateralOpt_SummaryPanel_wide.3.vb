@@ -15,7 +15,7 @@ Partial Public Class LateralOpt_SummaryPanel_wide : Inherits QUASATOR_PrintableC
         suspendUpdating = True
 
         Dim current As StateVariables_Double = common.GetCurrentState
-        If (current Is Nothing) Then Return
+        If (current Is Nothing) Then suspendUpdating = False : Return
 
         updateTireDisplay()
 
@@ -73,7 +73,7 @@ Partial Public Class LateralOpt_SummaryPanel_wide : Inherits QUASATOR_PrintableC
             ' A missing tire ends the refresh here. Reaching the later loops therefore means every
             ' wheel returned a tire in this loop, which is why the aligning loop has no null
             ' check.
-            If currentTire Is Nothing Then Return
+            If currentTire Is Nothing Then suspendUpdating = False : Return
             For o = 0 To calculationType.Length - 1
 
                 If (calculationType(o) = QUASATOR_YAxisType.SpringRate) Then
