@@ -63,6 +63,7 @@ Partial Public Class LateralOpt_SummaryPanel_wide
         ' writing.
         fileID = FreeFile()
         FileOpen(fileID, filepath, OpenMode.Output)
+        Try
 
         PrintLine(fileID, "Experiment Name:," & exportName)
 
@@ -86,7 +87,7 @@ Partial Public Class LateralOpt_SummaryPanel_wide
         PrintLine(fileID, "Rear," + RearTotal_Fy.Text + ", " + RearTotalRL.Text + ", " + RearTotal_Fx.Text + ", " + RearTotal_CS.Text + ", " + RearTotalCSPercent.Text + "," + RearTotalLR.Text + "," + RearTotalSAD.Text + ", ")
 
         PrintLine(fileID, "Responses,C.S. % Front,Static Margin,Front Lat %,Yaw,Steer Response,YawMomentReserve,Understeer")
-        PrintLine(fileID, ", " + StabilityFactor.Text + ", " + YawMoment.Text + ", " + SteerResponse.Text + "," + YawMomentReserve.Text + "," + UndersteerCoeff.Text)
+        PrintLine(fileID, ", , " + StabilityFactor.Text + ", , " + YawMoment.Text + ", " + SteerResponse.Text + "," + YawMomentReserve.Text + "," + UndersteerCoeff.Text)
 
         PrintLine(fileID, "Chasis Inputs,Vehicle Weight,a (in),Wheelbase,Rear Track")
         PrintLine(fileID, ", " + txt_vehicleWeight.Text + ", " + txt_agc.Text + ", " + txt_wheelbase.Text + ", " + txt_rearTrack.Text)
@@ -104,7 +105,9 @@ Partial Public Class LateralOpt_SummaryPanel_wide
         ' SPEED.
         PrintLine(fileID, " , " & stateData.longitudinalAcceleration.ToString() & ", " & stateData.lateralAcceleration.ToString() & ", " & ", " & stateData.speed.ToString())
 
-        FileClose(fileID)
+        Finally
+            FileClose(fileID)
+        End Try
     End Sub
 
     Private Sub LateralOpt_SummaryPanel_wide_Load(sender As Object, e As EventArgs) Handles MyBase.Load
