@@ -210,6 +210,8 @@ Public Class LateralOptimization
 
 
         For ind As Integer = 0 To 3
+            addLine = CType(vertgraph.lines(ind), TireLine)
+            _lpref.ColorIndex = ind
             addLine.Appearance = CType(_lpref.Clone, Tireopt_LineAppearance)
             addLine.Appearance.MarkerIndex = Singletons.SettingsInstance.veh_stateMarker
         Next
@@ -313,8 +315,8 @@ Public Class LateralOptimization
 
         general = New ToeCSSlopeGraph(c, rrg)
         general.XAxisType = QUASATOR_XAxisType.RearLatForce
-        AddGraph(general, 0, 1).View.XRange.Min = "-500"
         summaryGraph = AddGraph(general, 0, 1)
+        summaryGraph.View.XRange.Min = "-500"
         Singletons.SPA_gVisIDs(13) = summaryGraph.gVis_ID
         summaryGraph.ShowLegend(True, DockStyle.Bottom)
 
