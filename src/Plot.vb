@@ -11,7 +11,7 @@ Public Class Plot
                                             "SteelBlue", "ForestGreen", "Purple", "DodgerBlue", "DarkRed", _
                                             "DarkGreen", "DarkBlue", "DarkOrange", "DarkCyan", "DarkMagenta", "LightSteelBlue", "DeepPink", "DarkSlateGray", "LightBlue"}
     Public Shared Function ColorName(ByVal aColor As Color) As String
-        For n As Integer = 0 To UBound(ColorNames)
+        For n As Integer = 0 To Math.Min(UBound(ColorNames), UBound(LineColor))
             ' Colors are matched by ARGB value, and LineColor and ColorNames pair by index. Colors
             ' not in the palette fall back to Color.Name.
             If LineColor(n).ToArgb() = aColor.ToArgb() Then
@@ -318,7 +318,7 @@ Public Class Plot
         End If
         If min < 0 And max > 0 Then
             If minabs >= tick Then
-                If IsInteger(min / tick) Then
+                If Not IsInteger(min / tick) Then
                     ' Not on a False Boolean gives -1, so this is 1 And -1, which is True; with
                     ' startFromLow True it is 1 And 0, which is False. Zero alignment is requested
                     ' only when startFromLow is False.
@@ -332,7 +332,7 @@ Public Class Plot
             start = min
         End If
         ' 0 to 1 with tick 0.3 gives Floor(3.33) + 1 = 4 values, 0 to 0.9.
-        Dim ticks As Integer = Math.Floor(((max - min) / tick)) + 1
+        Dim ticks As Integer = Math.Floor(((max - start) / tick)) + 1
         Dim tickArray(ticks - 1) As Double
         For n As Integer = 0 To ticks - 1
             tickArray(n) = start
