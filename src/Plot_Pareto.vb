@@ -198,6 +198,7 @@ Public Class Plot_Pareto
         End If
 
         g.SmoothingMode = hMode
+        format.Dispose()
 
         Return rc
 
@@ -309,11 +310,11 @@ Public Class Plot_Pareto
                 bExpanded = False : bShrunk = False
                 For pt As Integer = 0 To nLabels - 1
                     right = barWidth(pt) + space
-                    If (v2(pt) < 0) Then
+                    If (v2(pt) <= 0) Then
                         ' A negative bar's label sits to the left of the bar's end. If the label
                         ' width plus spacing needs more room than that end leaves, shift the plot
                         ' right and narrow it by the same amount.
-                        Dim newleft As Integer = CInt(right - (bottom * pct(pt)))
+                        Dim newleft As Integer = CInt(previewBounds.Left + right - (bottom * pct(pt)))
                         If (newleft > left) Then
                             bottom -= (newleft - left)
                             left = newleft
@@ -430,6 +431,9 @@ Public Class Plot_Pareto
 
                 gFore.SmoothingMode = oldSmooth
                 gFore.SetClip(oldClip, Drawing2D.CombineMode.Replace)
+                oldClip.Dispose()
+                fillBrush.Dispose()
+                sf.Dispose()
                 gFore.DrawLine(Plot.outlinePen, bounds.Left, bounds.Bottom, bounds.Right, bounds.Bottom)
 
             End If
@@ -543,7 +547,12 @@ Public Class Plot_Pareto
                         bExpanded = True
                     End If
                 Else
-                    Dim newBottom As Integer = CInt((previewClient.Height - right - top) / pct(pt))
+                    Dim newBottom As Integer
+                    Try
+                        newBottom = CInt((previewClient.Height - right - top) / pct(pt))
+                    Catch ex As Exception
+                        newBottom = Integer.MaxValue
+                    End Try
                     If newBottom < bottom Then
                         bottom = newBottom
                         bShrunk = True
@@ -631,7 +640,7 @@ Public Class Plot_Pareto
                     temp.Y = rcBar.Y - temp.Height - space
                     sf.LineAlignment = StringAlignment.Far
                 Else
-                    temp.Y = rcBar.Y + rcBar.Height - space
+                    temp.Y = rcBar.Y + rcBar.Height + space
                     sf.LineAlignment = StringAlignment.Near
                 End If
 
@@ -642,6 +651,9 @@ Public Class Plot_Pareto
 
             gFore.SmoothingMode = oldSmooth
             gFore.SetClip(oldClip, Drawing2D.CombineMode.Replace)
+            oldClip.Dispose()
+            fillBrush.Dispose()
+            sf.Dispose()
             gFore.DrawLine(Plot.outlinePen, bounds.Left, bounds.Top, bounds.Left, bounds.Bottom)
 
         End If
