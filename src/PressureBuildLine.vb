@@ -29,6 +29,7 @@ Public Class PressureBuildLine
         iTire = from.iTire
         PBA = from.PBA
         PBA_GraphType = from.PBA_GraphType
+        PBA_LineType = from.PBA_LineType
     End Sub
 
     Public Overrides Function GetXPoints() As Double()
@@ -121,6 +122,8 @@ Public Class PressureBuildLine
     Public Overrides Function GetHash() As Integer
         Dim key As String = ""
         key &= Me.tireIndex & ","
+        key &= PBA_GraphType & "," & PBA_LineType & ","
+        If Not (PBA Is Nothing) Then key &= PBA.GetHashCode & ","
         If Not (Me.parentGraph Is Nothing) Then
             key &= Me.parentGraph.X_Multiplier & ","
             key &= Me.parentGraph.Y_Multiplier & ","
