@@ -52,7 +52,9 @@ Partial Public Class PressureBuild_SummaryPanel
             Dim sf As New StringFormat
             sf.Alignment = StringAlignment.Center
             ' Text boxes always print centered in their ForeColor, whatever their own TextAlign.
-            g.DrawString(t.Text, t.Font, New SolidBrush(t.ForeColor), r, sf)
+            Using br As New SolidBrush(t.ForeColor)
+                g.DrawString(t.Text, t.Font, br, r, sf)
+            End Using
             sf.Dispose()
             Return True
         End If
