@@ -85,8 +85,8 @@ Public Class PressureOptimizationLine
                         Select Case parentGraph.XAxisType
                             Case QUASATOR_XAxisType.CamberAngle
 
-                                If tireIndex = 0 Or tireIndex = 2 Then  'front then rear is assumed
-                                    calculationLines(i).FixedCamber = xpts(i)
+                                If (tireIndex = 0 Or tireIndex = 2) And Not Singletons.inTireMode Then  'front then rear is assumed
+                                    calculationLines(i).FixedCamber = -xpts(i)
 
                                 Else
                                     calculationLines(i).FixedCamber = xpts(i)
@@ -124,7 +124,7 @@ Public Class PressureOptimizationLine
                         Select Case parentGraph.XAxisType
                             Case QUASATOR_XAxisType.CamberAngle
 
-                                If tireIndex = 0 Or tireIndex = 2 Then  'front then rear is assumed
+                                If (tireIndex = 0 Or tireIndex = 2) And Not Singletons.inTireMode Then  'front then rear is assumed
                                     calculationLines(i).FixedCamber = -xpts(i)
 
                                 Else
