@@ -13,6 +13,8 @@ Public Class PressureSelectionForm
     ''' </summary>
     Public TirePressureSelections As Boolean()() = New Boolean(3)() {}
 
+    Private shownTireInd As Integer = -1
+
     ''' <summary>
     ''' Array.Clone is shallow, so these TireObject instances are the caller's own objects.
     ''' </summary>
@@ -145,7 +147,17 @@ Public Class PressureSelectionForm
     Private Sub ComboBoxTirePosition_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBoxTirePosition.SelectedIndexChanged
         ' The panel only ever shows the boxes of the selected tire; their state lives in the
         ' checks arrays between switches.
+        If shownTireInd >= 0 Then
+            For Each ctrlShown As Control In GroupBoxTirePressures.Controls
+                Dim cbShown As CheckBox = TryCast(ctrlShown, CheckBox)
+                If cbShown IsNot Nothing AndAlso CInt(cbShown.Tag) < TirePressureSelections(shownTireInd).Length Then
+                    TirePressureSelections(shownTireInd)(CInt(cbShown.Tag)) = cbShown.Checked
+                End If
+            Next
+        End If
+        shownTireInd = ComboBoxTirePosition.SelectedIndex
         GroupBoxTirePressures.Controls.Clear()
+        Me.CheckBoxSameTire.Enabled = False
 
 
         Select Case ComboBoxTirePosition.SelectedIndex
@@ -178,8 +190,7 @@ Public Class PressureSelectionForm
                     'for pressures to be applied
                     'right tire must have the same name as the tire
                     If Not tires(2) Is Nothing Then
-                        ' When either tire is Nothing, Enabled is left as it was for the previous
-                        ' position.
+                        ' When either tire is Nothing, Enabled stays False.
                         If tires(0).DisplayName = tires(2).DisplayName Then
                             Me.CheckBoxSameTire.Enabled = True
                         Else
@@ -366,15 +377,15 @@ Public Class PressureSelectionForm
         If CheckBoxSameTire.Checked Then
             Select Case ComboBoxTirePosition.SelectedIndex
                 Case 0
-                    ' The clone gives the paired tire its own array, so later edits on one side do
-                    ' not reach the other.
-                    lrChecks = DirectCast(lfChecks.Clone(), Boolean())
+                    ' Copying the elements keeps each tire on its own array, so later edits on one
+                    ' side do not reach the other.
+                    Array.Copy(lfChecks, lrChecks, lfChecks.Length)
                 Case 1
-                    rrChecks = DirectCast(rfChecks.Clone(), Boolean())
+                    Array.Copy(rfChecks, rrChecks, rfChecks.Length)
                 Case 2
-                    lfChecks = DirectCast(lrChecks.Clone(), Boolean())
+                    Array.Copy(lrChecks, lfChecks, lrChecks.Length)
                 Case 3
-                    rfChecks = DirectCast(rrChecks.Clone(), Boolean())
+                    Array.Copy(rrChecks, rfChecks, rrChecks.Length)
             End Select
         End If
 
