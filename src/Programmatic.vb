@@ -38,6 +38,7 @@ Public Class LineAppearanceConverter
                 If context IsNot Nothing Then
                     If context.Instance IsNot Nothing Then
                         If TypeOf (context.Instance) Is QUASATOR_LineAppearanceInterface Then
+                            SelectedObject = context.Instance
                             OkToEdit = True
                         ElseIf context.PropertyDescriptor IsNot Nothing Then
                             SelectedObject = context.PropertyDescriptor.GetValue(context.Instance)
@@ -208,11 +209,11 @@ Public Class Singletons
             If 3 = UBound(ss) Then
                 If 1 = Len(ss(1)) Then ss(1) = "0" & ss(1)
 
-                ProgramVersion = Double.Parse(ss(0) & "." & ss(1))
+                ProgramVersion = Double.Parse(ss(0) & "." & ss(1), Globalization.CultureInfo.InvariantCulture)
 
                 If 1 = Len(ss(3)) Then ss(3) = "0" & ss(3)
 
-                ProgramVersionMinor = Double.Parse(ss(2) & "." & ss(3))
+                ProgramVersionMinor = Double.Parse(ss(2) & "." & ss(3), Globalization.CultureInfo.InvariantCulture)
             End If
         Catch ex As Exception
         End Try
