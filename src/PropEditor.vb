@@ -11,10 +11,12 @@ Public Class PropEditor
     End Sub
 
     ''' <summary>
-    ''' Cancelling the close keeps this instance alive for reuse; closing the window hides it and
-    ''' refreshes graphs just like Accept.
+    ''' Cancelling the close keeps this instance alive for reuse; a user close hides it and
+    ''' refreshes graphs just like Accept. Other close reasons are let through.
     ''' </summary>
     Private Sub PropEditor_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        Dim fe As System.Windows.Forms.FormClosingEventArgs = TryCast(e, System.Windows.Forms.FormClosingEventArgs)
+        If fe IsNot Nothing AndAlso fe.CloseReason <> System.Windows.Forms.CloseReason.UserClosing Then Return
         e.Cancel = True
         Me.Visible = False
         UpdateGraphsAndLegends()
