@@ -74,7 +74,7 @@ Public Class QUASATOR_BasicGraphLine
         End If
         Dim SZ As Integer = Math.Min(data.Length, MarkerNames.Length)
         Dim ans(SZ - 1) As String
-        For ct As Integer = 0 To data.Length - 1
+        For ct As Integer = 0 To SZ - 1
             ans(ct) = MarkerNames(ct)
         Next ct
         Return ans
