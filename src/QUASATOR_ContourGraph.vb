@@ -325,10 +325,9 @@ Public Class QUASATOR_ContourGraph
 
 
                     If Not Double.IsNaN(differenceValues(slipindex, camberindex)) Then
-                        ' CInt rounds to the nearest integer, with halves going to the even
-                        ' neighbour, so band n holds points roughly 20n-10 to 20n+10 below the
-                        ' best grip. For example, 30 maps to band 2, and so does 50.
-                        Dim ncolor As Integer = CInt(differenceValues(slipindex, camberindex) / 20)
+                        ' Floor rounds down, so band n holds points from 20n up to 20n+20 below
+                        ' the best grip. For example, 30 maps to band 1, and 50 maps to band 2.
+                        Dim ncolor As Integer = CInt(Floor(differenceValues(slipindex, camberindex) / 20))
                         ' Out-of-range results clamp into bands 0 and 24. Only the first 25 colors
                         ' are ever used.
                         If (ncolor >= 0 And ncolor < 25) Then

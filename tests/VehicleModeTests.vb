@@ -203,7 +203,7 @@ Public Class VehicleModeTests
         ' LF: the model gets IA = 2 - plotted camber, at load 250 (the lower clamp) and SR / 20.
         Dim grip = Function(sa As Double, c As Double) Math.Abs(common.GetTire(0).Lateral(250, sa, st.slipRatio(0) / 20, 2 - c, st.speed, 10, common.GlobalMu(0), True))
         Dim peak As Double = Enumerable.Range(0, lf.camberAngLength).Max(Function(k) grip(band0.x(0), lf.camberOffset + k * lf.camberAngInterval))
-        Assert.InRange(peak - grip(band0.x(0), band0.y(0)), 0, 10)
+        Assert.InRange(peak - grip(band0.x(0), band0.y(0)), 0, 20)
     End Sub
 
     <Fact>
