@@ -71,6 +71,7 @@ Public Class QUASATOR_File_IO
             inp.Close()
             Throw New ReadData_Exception(Me, "Data New - Close: " + filename)
         End If
+        inp.Close()
         ' Only CR LF separates lines, so a file with bare LF endings becomes one entry. Split
         ' always returns at least one element, so Buf(0) exists even for an empty file.
         Buf = x.Split(New String() {vbCrLf}, StringSplitOptions.None)
@@ -184,7 +185,7 @@ Public Class QUASATOR_File_IO
         If EOF Then Rewind()
         If SectionType = 1 Then
             ' If the next line is the current section's header, it is stepped over.
-            If Section = Buf(LineNum) Then
+            If LineNum < Buf.Length AndAlso Section = Buf(LineNum) Then
                 BufLine = GetLine()
             End If
         End If
@@ -211,6 +212,7 @@ Public Class QUASATOR_File_IO
         ' is still found.
         If CurrLine > 0 Then
             Rewind()
+            BufLine = GetLine()
             For i As Integer = 0 To CurrLine
                 If SectionType = 1 Then
                     If Len(BufLine) > 16 Then
@@ -219,7 +221,6 @@ Public Class QUASATOR_File_IO
                             If BufLine.StartsWith(SearchKey) Then Return LineNum
                         End If
                     End If
-                    BufLine = GetLine()
                 Else
                     If Trim(iLine).StartsWith(SearchKey) Then Return LineNum
                 End If
@@ -670,7 +671,7 @@ Public Class QUASATOR_File_IO
 
         'Get List.
         Dim i As Integer = iLine.IndexOf(Comment_Char)
-        If i > 0 Then iLine = Left(iLine, i)
+        If i > -1 Then iLine = Left(iLine, i)
 
         Dim strings() As String = Nothing
         Dim Index As Integer = 0
