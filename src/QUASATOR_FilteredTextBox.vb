@@ -127,6 +127,9 @@ Public Class QUASATOR_FilteredTextBox
                 Case ControlChars.Cr
                     'don't do anything for the moment
                     newstr = Text
+                    curIndex = SelectionStart
+                Case Else
+                    Return
             End Select
         Else
             newstr = Text.Substring(0, SelectionStart) + e.KeyChar + Text.Substring(SelectionStart + SelectionLength)
