@@ -63,7 +63,8 @@ Public Class QUASATOR_GVis_Fullscreen
                 Me.PrintDialog1.Document.Print()
             End If
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -93,6 +94,7 @@ Public Class QUASATOR_GVis_Fullscreen
                 gs.DrawImage(_gvis.legend.bmp, p)
             End If
         End If
+        gs.Dispose()
 
         ' A separate bitmap goes to the clipboard, so later redraws of the buffer do not change
         ' what was copied.
