@@ -189,22 +189,24 @@ Public Class QUASATOR_GraphVisualization
                         End If
                     Else
                         If TypeOf graph Is TireGraph Then
-                            ' The count check skips this block once the Show Original submenu
-                            ' already holds its two items.
-                            If haveCurveFits() And Not mnuOriginalLine.MenuItems.Count = 2 Then
-                                mnuOriginalLine.MenuItems.Add(mnuOriginalLineOne)
-                                mnuOriginalLine.MenuItems.Add(mnuOriginalLineAll)
-                                mnuSecondOrder.MenuItems.Add(mnuSecondOrderOne)
-                                mnuSecondOrder.MenuItems.Add(mnuSecondOrderAll)
-                                mnuThirdOrder.MenuItems.Add(mnuThirdOrderOne)
-                                mnuThirdOrder.MenuItems.Add(mnuThirdOrderAll)
-                                mnuFirstOrder.MenuItems.Add(mnuFirstOrderOne)
-                                mnuFirstOrder.MenuItems.Add(mnuFirstOrderAll)
+                            ' The count check skips building the submenus once the Show Original
+                            ' submenu already holds its two items.
+                            If haveCurveFits() Then
+                                If Not mnuOriginalLine.MenuItems.Count = 2 Then
+                                    mnuOriginalLine.MenuItems.Add(mnuOriginalLineOne)
+                                    mnuOriginalLine.MenuItems.Add(mnuOriginalLineAll)
+                                    mnuSecondOrder.MenuItems.Add(mnuSecondOrderOne)
+                                    mnuSecondOrder.MenuItems.Add(mnuSecondOrderAll)
+                                    mnuThirdOrder.MenuItems.Add(mnuThirdOrderOne)
+                                    mnuThirdOrder.MenuItems.Add(mnuThirdOrderAll)
+                                    mnuFirstOrder.MenuItems.Add(mnuFirstOrderOne)
+                                    mnuFirstOrder.MenuItems.Add(mnuFirstOrderAll)
 
-                                mnuCurveFit.MenuItems.Add(mnuOriginalLine)
-                                mnuCurveFit.MenuItems.Add(mnuFirstOrder)
-                                mnuCurveFit.MenuItems.Add(mnuSecondOrder)
-                                mnuCurveFit.MenuItems.Add(mnuThirdOrder)
+                                    mnuCurveFit.MenuItems.Add(mnuOriginalLine)
+                                    mnuCurveFit.MenuItems.Add(mnuFirstOrder)
+                                    mnuCurveFit.MenuItems.Add(mnuSecondOrder)
+                                    mnuCurveFit.MenuItems.Add(mnuThirdOrder)
+                                End If
                                 mnuCurveFit.Visible = True
                                 cm.MenuItems.Add(mnuCurveFit)
                             End If
@@ -643,7 +645,9 @@ Public Class QUASATOR_GraphVisualization
     Public Sub Redraw_Legend()
         If legend Is Nothing Then CreateLegend()
         legend.SetDirty()
-        legend.UpdateBufferBmp(Me.CreateGraphics)
+        Using lg As Graphics = Me.CreateGraphics
+            legend.UpdateBufferBmp(lg)
+        End Using
     End Sub
     Public Sub ShowLegend(ByVal show As Boolean)
         If legend Is Nothing Then CreateLegend()
@@ -862,7 +866,7 @@ Public Class QUASATOR_GraphVisualization
                                 CType(graph, TireGraph).isAllPoints = False
                                 For lrCounter As Integer = 0 To pressSelection.lrChecks.Length - 1
                                     pressSelection.lrChecks(lrCounter) = True
-                                    ReDim CType(graph, TireGraph).pointsTurnedOnArray(Me.graph.Line(0).points.Length - 1)
+                                    CType(graph, TireGraph).pointsTurnedOnArray(lrCounter) = True
                                 Next
                                 setupPointSelect(Me, False)
                             End If
@@ -876,7 +880,7 @@ Public Class QUASATOR_GraphVisualization
                                 CType(graph, TireGraph).isAllPoints = False
                                 For rrCounter As Integer = 0 To pressSelection.rrChecks.Length - 1
                                     pressSelection.rrChecks(rrCounter) = True
-                                    ReDim CType(graph, TireGraph).pointsTurnedOnArray(Me.graph.Line(0).points.Length - 1)
+                                    CType(graph, TireGraph).pointsTurnedOnArray(rrCounter) = True
                                 Next
                                 setupPointSelect(Me, False)
                             End If
@@ -922,7 +926,9 @@ Public Class QUASATOR_GraphVisualization
         If graph Is Nothing Then
             ' With no graph, a red cross and a message mark the empty control. No buffer is made,
             ' so CreateGraphBitmap returns Nothing for such a control.
-            e.Graphics.FillRectangle(New SolidBrush(Me.BackColor), 0, 0, Me.Width, Me.Height)
+            Using bgBrush As New SolidBrush(Me.BackColor)
+                e.Graphics.FillRectangle(bgBrush, 0, 0, Me.Width, Me.Height)
+            End Using
             e.Graphics.DrawLine(Pens.Red, 0, 0, Me.Width, Me.Height)
             e.Graphics.DrawLine(Pens.Red, 0, Me.Height, Me.Width, 0)
             e.Graphics.DrawString("No graph object set", Me.Font, Brushes.Black, 0, 0)
@@ -1029,6 +1035,7 @@ Public Class QUASATOR_GraphVisualization
 
                         Dim a As Graphics = Graphics.FromImage(legend.bmp)
                         bb.DrawImage(legend.bmp, legend.Location)
+                        a.Dispose()
                     End If
 
                 End If
@@ -1099,6 +1106,7 @@ Public Class QUASATOR_GraphVisualization
         Dim grp As Graphics = Me.CreateGraphics
         Dim g As New PaintEventArgs(grp, rec)
         OnPaint(g)
+        grp.Dispose()
     End Sub
     ''' <summary>
     ''' Returns a copy of the buffer with highlights and legend drawn on, so the caller owns it and
@@ -1122,10 +1130,12 @@ Public Class QUASATOR_GraphVisualization
 
                     Dim g As Graphics = Graphics.FromImage(legend.bmp)
                     a.DrawImage(legend.bmp, legend.Location)
+                    g.Dispose()
 
                 End If
             End If
         End If
+        a.Dispose()
         Dim bm As Bitmap = New Bitmap(bufferBmp)
         Return bm
     End Function
@@ -1540,6 +1550,7 @@ Public Class QUASATOR_GraphVisualization
                     Next
                     MaxDataLN = LineNumber + 1
                     tt_View(MaxDataLN).lineNumber = LineNumber
+                    tt_View(MaxDataLN).lineIndex = nearestLN
                     tt_View(MaxDataLN).DisplayFlag = HL_Point.TT_DisplayFlag.DF_MaxData
                     tt_View(MaxDataLN).isVisible = True
                     ' Starts the one-shot timer. For MaxDataInterval milliseconds the chosen
@@ -1565,9 +1576,12 @@ Public Class QUASATOR_GraphVisualization
             ' Min and Abs keep the rectangle valid when dragging up or left. The fill is red at
             ' alpha 50 under a dashed outline.
             m_Gr.FillRectangle(myBrush, Math.Min(selRect.X, e.X), Math.Min(selRect.Y, e.Y), Math.Abs(e.X - selRect.X), Math.Abs(e.Y - selRect.Y))
+            myBrush.Dispose()
             m_Gr.DrawRectangle(m_Pen, Math.Min(selRect.X, e.X), Math.Min(selRect.Y, e.Y), Math.Abs(e.X - selRect.X), Math.Abs(e.Y - selRect.Y))
             ' Drawn straight to the screen, bypassing OnPaint; the next real paint removes it.
-            Me.CreateGraphics.DrawImage(m_TempBitmap, 0, 0)
+            Using sg As Graphics = Me.CreateGraphics
+                sg.DrawImage(m_TempBitmap, 0, 0)
+            End Using
         End If
     End Sub
 
@@ -2321,13 +2335,13 @@ Public Class QUASATOR_GraphVisualization
                     ' disc is green for the slot just chosen while the timer runs and orange
                     ' otherwise. Other markers are an 8 pixel black dot.
                     If MaxDataTimer.Enabled And i = MaxDataLN Then
-                        g.FillEllipse(New Pen(Color.Green).Brush, pmx - 6, pmy - 6, 12, 12)
+                        g.FillEllipse(Brushes.Green, pmx - 6, pmy - 6, 12, 12)
                     Else
-                        g.FillEllipse(New Pen(Color.Orange).Brush, pmx - 6, pmy - 6, 12, 12)
+                        g.FillEllipse(Brushes.Orange, pmx - 6, pmy - 6, 12, 12)
                     End If
-                    g.FillEllipse(New Pen(Color.DarkRed).Brush, pmx - 4, pmy - 4, 8, 8)
+                    g.FillEllipse(Brushes.DarkRed, pmx - 4, pmy - 4, 8, 8)
                 Case Else
-                    g.FillEllipse(New Pen(Color.Black).Brush, pmx - 4, pmy - 4, 8, 8)
+                    g.FillEllipse(Brushes.Black, pmx - 4, pmy - 4, 8, 8)
             End Select
 
 
@@ -2384,9 +2398,12 @@ Public Class QUASATOR_GraphVisualization
             End If
             tt_View(i).isVisible = True
         Next
+        g.Dispose()
         ' Pushes the whole buffer to the screen at once, so markers appear without waiting for a
         ' paint.
-        CreateGraphics.DrawImage(bufferBmp, 0, 0)
+        Using sg As Graphics = CreateGraphics()
+            sg.DrawImage(bufferBmp, 0, 0)
+        End Using
     End Sub
 
 
@@ -2538,6 +2555,8 @@ Public Class QUASATOR_GraphVisualization
             Loop
             If LoopCt <= 0 Then Return False
             MaxDataLN = ChkLoopCt + 1
+            data = graph.Line(MaxDataLN - 1).GetPoints
+            If data Is Nothing Then Return False
         End If
         c = data(tt_View(MaxDataLN).lineIndex)
         If View.XRange.Max <> "Auto" And View.XRange.Min <> "Auto" And
