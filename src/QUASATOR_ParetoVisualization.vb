@@ -141,7 +141,9 @@ Partial Public Class QUASATOR_ParetoVisualization
         forceRedraw = False
 
         If (graph Is Nothing) Then
-            e.Graphics.FillRectangle(New SolidBrush(BackColor), 0, 0, Width, Height)
+            Using bgBrush As New SolidBrush(BackColor)
+                e.Graphics.FillRectangle(bgBrush, 0, 0, Width, Height)
+            End Using
             e.Graphics.DrawLine(Pens.Red, 0, 0, Width, Height)
             e.Graphics.DrawLine(Pens.Red, 0, Height, Width, 0)
 
