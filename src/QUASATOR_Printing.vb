@@ -44,6 +44,10 @@ Public Class QUASATOR_Printing
         ev.Graphics.DrawString(ProgramVersionString, versionFont, Brushes.Black, marginRect.X, versionRect.Y)
 
         ev.Graphics.DrawString(sFooter, footerFont, Brushes.Black, New RectangleF(versionRect.X, versionRect.Y, versionRect.Width, versionRect.Height), sf)
+        headerFont.Dispose()
+        footerFont.Dispose()
+        versionFont.Dispose()
+        sf.Dispose()
         ' ev is ByRef. The caller's variable now holds a new event object whose MarginBounds is
         ' the reduced body area, so callers must lay out content from it after this call.
         ev = New Printing.PrintPageEventArgs(ev.Graphics, marginRect, ev.PageBounds, ev.PageSettings)
@@ -110,6 +114,10 @@ Public Class QUASATOR_Printing
             End If
 
         End If
+        headerFont.Dispose()
+        footerFont.Dispose()
+        versionFont.Dispose()
+        sf.Dispose()
         ' As in the other overload, the caller's ev is replaced so that later drawing uses the
         ' reduced MarginBounds.
         ev = New Printing.PrintPageEventArgs(ev.Graphics, marginRect, ev.PageBounds, ev.PageSettings)
