@@ -104,6 +104,7 @@ Public MustInherit Class QUASATOR_TireAnalysis
     Protected Function AddGraph(ByVal graph As QUASATOR_GraphInterface, ByVal x As Integer, ByVal y As Integer, ByRef gV_IDs() As Integer) As QUASATOR_GraphVisualization
         Dim gvis As QUASATOR_GraphVisualization
         gvis = AddGraph(graph, x, y, InitialGVisSettings.Default)
+        If gvis Is Nothing Then Return Nothing
         ' store gV_ID in array
         Dim count As Integer
         If gV_IDs Is Nothing Then count = 0 Else count = gV_IDs.Length
@@ -182,7 +183,7 @@ Public MustInherit Class QUASATOR_TireAnalysis
         gvis.SetGraph(graph)
         gvis.ContextMenu = GraphContextMenu
         gvis.SetFilterSpec(_defaultGraphFilter)
-        graphs.Add(gvis)
+        If _graphNumber >= graphs.Count Then graphs.Add(gvis)
         _graphNumber += 1
         Return gvis
     End Function
