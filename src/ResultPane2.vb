@@ -71,9 +71,9 @@ Public Class ResultPane2
         'and see if it should be activated.  If so then do so, else don't.
 
         Dim active As Boolean = True
-        ' The walk starts at sender, so when an ancestor raised the event the pane's own Visible
-        ' is not checked. The grid counts as active only if every control on the chain is visible.
-        Dim ctrler As Control = sender
+        ' The walk starts at the pane itself, whichever control raised the event.
+        ' The grid counts as active only if every control on the chain is visible.
+        Dim ctrler As Control = Me
         While (Not ctrler Is Nothing)
             active = active And ctrler.Visible
             ctrler = ctrler.Parent
