@@ -73,7 +73,7 @@ Public Class SaveGraphProperties
     End Function
 
     Private Sub btn_Save_Graph_Folder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Save_Graph_Folder.Click
-        Dim Fol As New FolderBrowserDialog
+        Using Fol As New FolderBrowserDialog
 
         Fol.Description = "Select a folder to save graph image files"
         Fol.RootFolder = System.Environment.SpecialFolder.Desktop
@@ -83,8 +83,8 @@ Public Class SaveGraphProperties
         If Fol.ShowDialog <> DialogResult.OK Then Exit Sub
 
         SaveGraph_Dir = Fol.SelectedPath
-        If cBox_Graph_Format.SelectedIndex > 0 Then QUASATOR_GraphVisualization.SaveGraphImageFormat = cBox_Graph_Format.SelectedIndex
         Compact_Filename_to_Label(lbl_Save_Graph_Folder, Fol.SelectedPath)
+        End Using
 
     End Sub
 
@@ -120,6 +120,7 @@ Public Class SaveGraphProperties
         If ("\My Documents" = Strings.Right(ModString, 13)) Then ModString = "<My Documents>"
 
         Dim StringSize = g.MeasureString(ModString, Lbl.Font)
+        g.Dispose()
 
         ' Shorten only when the text is wider than the label minus its margins; PathEllipsis keeps
         ' the start and end of the path and puts "..." in the middle.
