@@ -330,7 +330,7 @@ Public Class TireObject
     Default Public ReadOnly Property Pressure(ByVal pressureIndex As Integer) As Double
         Get
             ' Out-of-range indices return 0.0 instead of throwing.
-            If pressureIndex >= 0 And pressureIndex <= UBound(psi) Then
+            If psi IsNot Nothing AndAlso (pressureIndex >= 0 And pressureIndex <= UBound(psi)) Then
                 Return psi(pressureIndex)
             Else
                 Return 0.0
@@ -374,20 +374,20 @@ Public Class TireObject
             If locstr.Length > 0 Then locstr = " (" & locstr & ")"
             ' Construction is removed from the title so it is not shown twice. For example, year
             ' 2019, Construction "R25B" and Title "R25B - D1234" give "2019 R25B  - D1234".
-            dispName = year & " " & Construction & " " & DNumberString.Replace(Construction, "")
+            dispName = year & " " & Construction & " " & If(Construction.Length > 0, DNumberString.Replace(Construction, ""), DNumberString)
             Return dispName
         End Get
     End Property
 
     Public ReadOnly Property TrackingString As String
         Get
-            Return Construction & " " & DNumberString.Replace(Construction, "")
+            Return Construction & " " & If(Construction.Length > 0, DNumberString.Replace(Construction, ""), DNumberString)
         End Get
     End Property
     Public ReadOnly Property Items(ByVal pressureIndex As Integer) As TA_Tire
         Get
             ' Out-of-range indices return Nothing instead of throwing.
-            If pressureIndex >= 0 And pressureIndex <= UBound(tireData) Then
+            If tireData IsNot Nothing AndAlso (pressureIndex >= 0 And pressureIndex <= UBound(tireData)) Then
                 Return tireData(pressureIndex)
             Else
                 Return Nothing
@@ -540,7 +540,7 @@ Public Class TireObject
                 Tstring = tire.TrimmedTitle
             End If
         End If
-        Return Construction & " " & DNumberString.Replace(Construction, "")
+        Return Construction & " " & If(Construction.Length > 0, DNumberString.Replace(Construction, ""), DNumberString)
     End Function
 
 End Class
