@@ -109,6 +109,7 @@ Public Class TORDENEX_ColorPicker
 
     Private Sub Panel1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseDown
 
+        If colorMenu Is Nothing Then Return
         colorMenu.Show(Me, New Point(e.X, e.Y))
 
     End Sub
