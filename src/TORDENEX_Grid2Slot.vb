@@ -98,14 +98,16 @@ Partial Public Class TORDENEX_Grid2Slot
                     If ((e.Effect And DragDropEffects.Copy) = DragDropEffects.Copy) Then
                         Dim sl As TORDENEX_Grid2Slot = CType(e.Data.GetData(Me.GetType), TORDENEX_Grid2Slot)
 
-                        ' When a slot is dropped on itself, its control is not disposed because it
-                        ' is the clone source.
+                        ' When a slot is dropped on itself, its control is disposed only after
+                        ' cloning, because it is the clone source.
                         If Contents Is Nothing = False And Me Is sl = False Then
                             Contents.Dispose()
                         End If
 
                         If sl.Contents Is Nothing = False Then
+                            Dim oldContents As Control = Me.Contents
                             Me.Contents = CType(CType(sl.Contents, ICloneable).Clone, Control)
+                            If Me Is sl Then oldContents.Dispose()
                             ' Layout settings follow the contents, so they are copied only when
                             ' the source has something to clone.
                             MinSize = sl.MinSize
