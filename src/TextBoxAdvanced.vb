@@ -170,7 +170,7 @@ Public Class TextBoxAdvanced
         End If
 
         ' VB's / operator divides in floating point, so 1/2 gives 0.5, not 0.
-        value = big + numerator / denominator
+        value = If(big < 0, big - numerator / denominator, big + numerator / denominator)
 
         Return True
     End Function
@@ -244,18 +244,24 @@ Public Class TextBoxAdvanced
             MyBase.WndProc(m)
             Dim hDC As IntPtr
             hDC = GetWindowDC(Me.Handle)
-            Dim g As Graphics = Graphics.FromHdc(hDC)
-            Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
-            Dim outerB As New Bitmap(Width, Height)
-            Dim gr As Graphics = Graphics.FromImage(outerB)
-            DrawEdge(gr.GetHdc, rect, &H8, &H80F Or BF_ADJUST)
-            gr.ReleaseHdc()
-            ' Pixels in the Control color become transparent, so only the edge lines overlay the
-            ' painted box.
-            outerB.MakeTransparent(SystemColors.Control)
-            g.DrawImage(outerB, 0, 0)
-            ' Each GetWindowDC must be paired with a ReleaseDC.
-            ReleaseDC(Me.Handle, hDC)
+            Try
+                Using g As Graphics = Graphics.FromHdc(hDC)
+                    Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
+                    Using outerB As New Bitmap(Width, Height)
+                        Using gr As Graphics = Graphics.FromImage(outerB)
+                            DrawEdge(gr.GetHdc, rect, &H8, &H80F Or BF_ADJUST)
+                            gr.ReleaseHdc()
+                        End Using
+                        ' Pixels in the Control color become transparent, so only the edge lines overlay the
+                        ' painted box.
+                        outerB.MakeTransparent(SystemColors.Control)
+                        g.DrawImage(outerB, 0, 0)
+                    End Using
+                End Using
+            Finally
+                ' Each GetWindowDC must be paired with a ReleaseDC.
+                ReleaseDC(Me.Handle, hDC)
+            End Try
         End If
     End Sub
 
