@@ -58,17 +58,19 @@ Public Class TireAnalyzer_Session
 
 			Try
 				If File.Exists(DefaultSettingsFile) Then
-					Dim preferencesStream As New BinaryReader(New FileStream(DefaultSettingsFile, FileMode.Open))
+					Using preferencesStream As New BinaryReader(New FileStream(DefaultSettingsFile, FileMode.Open))
 					MsgBox("Reading Preferences.")
 					SettingsInstance.ReadPreferences(preferencesStream)
 					MsgBox("Preferences Read.")
 					preferencesStream.Close()
+					End Using
 				Else
 					SettingsInstance.SetToDefaults()
 				End If
 
 			Catch ex As Exception
 				MsgBox("Crashed reading preferences.")
+				SettingsInstance.SetToDefaults()
 			End Try
 
 			MsgBox("Preferences Read.")
@@ -106,7 +108,8 @@ Public Class TireAnalyzer_Session
 			Try
 				If File.Exists(FN) = False Then Return Nothing
 
-				Dim quasatorFileStream As New FileStream(FN, FileMode.Open, FileAccess.Read)
+				Dim hdr_id As String
+				Using quasatorFileStream As New FileStream(FN, FileMode.Open, FileAccess.Read)
 
 				Dim quasatorRDR As New BinaryReader(quasatorFileStream)
 				Dim Buffer() As Byte
@@ -128,8 +131,9 @@ Public Class TireAnalyzer_Session
 				Buffer2 = quasatorRDR.ReadBytes(lenth)
 
 				Dim quasatorStr As New System.Text.ASCIIEncoding
-				Dim hdr_id As String = quasatorStr.GetString(Buffer2)
+				hdr_id = quasatorStr.GetString(Buffer2)
 				quasatorRDR.Close()
+				End Using
 
 				' Get Program Name
 				Dim hdrIND As Int32 = hdr_id.IndexOf(","c)
@@ -147,7 +151,7 @@ Public Class TireAnalyzer_Session
 				Try
 					If 3 = UBound(parts) Then
 						If Len(parts(1)) = 1 Then parts(1) = "0" + parts(1)
-						Version = Double.Parse(parts(0) & "." & parts(1))
+						Version = Double.Parse(parts(0) & "." & parts(1), System.Globalization.CultureInfo.InvariantCulture)
 						Return hdr_id
 					End If
 				Catch ex As Exception
@@ -326,6 +330,7 @@ Public Class TireAnalyzer_Session
 			Catch ex As Exception
 				ShowError("LoadSession: " & FN, ex)
 				myMain.Switch_to_Tire_Mode()
+				Return ""
 			End Try
 			Return VerStr
 		End Function
@@ -361,7 +366,7 @@ Public Class TireAnalyzer_Session
 			Dim dlgres As DialogResult = openQuasatorDialog.ShowDialog()
 			Try
 				If dlgres = Windows.Forms.DialogResult.OK Then
-					If LoadSession(openQuasatorDialog.FileName) Is Nothing Then
+					If String.IsNullOrEmpty(LoadSession(openQuasatorDialog.FileName)) Then
 						ShowError("Load Session error file=" & openQuasatorDialog.FileName, Nothing)
 						Return DialogResult.Abort
 					End If
@@ -417,11 +422,12 @@ Public Class TireAnalyzer_Session
 				Dim dir As String = IO.Path.GetDirectoryName(FN)
 				If Not IO.Directory.Exists(dir) Then IO.Directory.CreateDirectory(dir)
 
-				Dim inFileStream As New FileStream(FN, FileMode.Create)
+				Using inFileStream As New FileStream(FN, FileMode.Create)
 				inFor.Serialize(inFileStream, mySession)
 				mySession.Additional = New Additional_Session(ProgramVersion)
 				mySession.Additional.Write_Session(inFileStream)
 				inFileStream.Close()
+				End Using
 				Dim FNTV As String = Path.GetFileName(FN)
 				If FNTV <> "autosave.quasator" Then myMain.MainTitle = FNTV
 				Return DialogResult.OK
