@@ -431,11 +431,11 @@ Partial Public Class TireGraph
             nameAddedDNum = True
             dNum = tire.DNumberString
             nameAddedInflation = True
-            inflation = CType(CommonDataObject.GetTire(tireIndex), QUASATOR_Tire).Inflation
+            inflation = CType(CommonDataObject.GetCompTire(tireIndex), QUASATOR_Tire).Inflation
             firstTire = False
           Else
-            tire = CommonDataObject.GetTireObject(tireIndex)
-            val = CType(CommonDataObject.GetTire(tireIndex), QUASATOR_Tire).Inflation
+            tire = CommonDataObject.GetCompTireObject(tireIndex)
+            val = CType(CommonDataObject.GetCompTire(tireIndex), QUASATOR_Tire).Inflation
             If nameAddedYear And (tire.YearValue <> year) Then nameAddedYear = False
             If nameAddedDNum And (tire.DNumberString <> dNum) Then nameAddedDNum = False
             If nameAddedInflation And (val <> inflation) Then nameAddedInflation = False
@@ -1028,10 +1028,6 @@ Partial Public Class TireGraph
       ' Goes through the FormatString setter, which grows the array. Slots without a string stay
       ' Nothing.
       If sr.ReadBoolean Then Me(count) = sr.ReadString
-    Next
-    For count = 0 To compLines.Count - 1
-      line = TireLine.ReadBinary(sr, Me)
-      lines.Add(line)
     Next
     font_axis = ReadFont(sr)
     font_title = ReadFont(sr)
