@@ -10,7 +10,7 @@ Public Class TireGraph_Format_UIEditor
     ''' returned unchanged, so the property keeps its value.
     ''' </summary>
     Overloads Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
-        Dim fm As New GraphTitleFormat
+        Using fm As New GraphTitleFormat
         fm.FormatString = CType(value, String)
         Dim res As DialogResult
         res = fm.ShowDialog(TopMostWindow)
@@ -19,6 +19,7 @@ Public Class TireGraph_Format_UIEditor
         Else
             Return value
         End If
+        End Using
     End Function
 
 
