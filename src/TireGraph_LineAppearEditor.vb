@@ -121,6 +121,7 @@ Public Class TireGraph_LineAppearEditor
 
     Private Sub LinesList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LinesList.SelectedIndexChanged
         UpdateControls()
+        If graph Is Nothing OrElse LinesList.SelectedIndex < 0 Then Exit Sub
         Dim col As Color = Color.Gray
         Dim mrk As Plot_XY.MarkerTypes = Plot_XY.MarkerTypes.Cross
         Dim tps As Plot_XY.LineTypes = Plot_XY.LineTypes.DashDotDot
