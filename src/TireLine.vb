@@ -180,6 +180,7 @@ Public Class TireLine
         ' lastHash is not copied, so the copy compares its own hash with 0 and normally
         ' recalculates on first use.
         Me.parentGraph = from.parentGraph
+        Me.name = from.name
 
         Me.tireIndex = from.tireIndex
         Me.stateSource = from.stateSource
@@ -779,6 +780,7 @@ Public Class TireLine
 
         'First determine hash code on line properties
         key &= tireIndex & ","
+        key &= SpecificPressureIndex & ","
 
         ' Then perform it on graph data, first the scales of both axis...
         If Not parentGraph Is Nothing Then
