@@ -261,8 +261,11 @@ Public Class TireModeForm
         Dim result As DialogResult = ofd.ShowDialog()
         If result = DialogResult.OK Then
             Dim sr As New BinaryReader(ofd.OpenFile())
-            LoadTemplate(sr, answer = DialogResult.Yes)
-            sr.Close()
+            Try
+                LoadTemplate(sr, answer = DialogResult.Yes)
+            Finally
+                sr.Close()
+            End Try
             ' The path is stored only after LoadTemplate returns without throwing.
             My.Settings.Template_Path = ofd.FileName
         End If
@@ -291,8 +294,11 @@ Public Class TireModeForm
         answer = sfd.ShowDialog()
         If answer = DialogResult.OK Then
             Dim sw As New BinaryWriter(sfd.OpenFile())
-            SaveTemplate(sw)
-            sw.Close()
+            Try
+                SaveTemplate(sw)
+            Finally
+                sw.Close()
+            End Try
             My.Settings.Template_Path = sfd.FileName
         End If
 
@@ -731,7 +737,7 @@ Public Class TireModeForm
     End Sub
 
     Private Sub ResultsTabs_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ResultsTabs.MouseDown
-        If e.Button = MouseButtons.Right Then
+        If e.Button = MouseButtons.Right AndAlso ResultsTabs.SelectedTab IsNot Nothing Then
             ' The menu is anchored on the selected tab, so its SourceControl is that tab and not
             ' necessarily the one under the pointer.
             TabMenu.Show(ResultsTabs.SelectedTab, e.Location)
