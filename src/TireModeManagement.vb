@@ -45,8 +45,8 @@ Public Class TireModeManagement
   Public Overridable Sub SetTires(ByVal ParamArray tireData() As TireDataInfo)
     ' Sets the values in the 10 rows.  Warning, this routine bypasses the 
     ' validations normally done when the rows are edited manually
-    If tireData.Length > 10 Then
-      ' Anything past ten tires is dropped.
+    If tireData.Length <> 10 Then
+      ' Anything past ten tires is dropped; missing tires are left empty.
       ReDim Preserve tireData(9)
     End If
 
@@ -110,6 +110,7 @@ Public Class TireModeManagement
   ''' Only rows holding a tire write their mu back. Cancel writes nothing.
   ''' </summary>
   Private Sub btn_Accept_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Accept.Click
+    tenTires = MyClass.GetTires
     For i = 0 To 9
       If tenTires(i).tObj IsNot Nothing Then
         CType(tenTires(i).tObj.Items(tenTires(i).presId), QUASATOR_Tire).Global_Mu = CType(tenTires(i).tireMu, Double)
