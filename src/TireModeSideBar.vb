@@ -14,6 +14,7 @@ Public Class TireModeSideBar
         InitializeComponent()
 
         Me.TireSelectionPanel1.CommonDataObject = data
+        Me.TireModeStateEditor1.SetCommonData(data)
 
         ' Add any initialization after the InitializeComponent() call.
 
@@ -36,6 +37,7 @@ Public Class TireModeSideBar
     Private Sub btn_Help_Click(sender As Object, e As EventArgs) Handles btn_Help.Click
         Dim TireModeInfo As New TireModeInfo
         TireModeInfo.ShowDialog()
+        TireModeInfo.Dispose()
 
     End Sub
     Public Sub btn_ManageTires_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ManageTires.Click
@@ -74,6 +76,7 @@ Public Class TireModeSideBar
         With Tire_Selection_Dialog.lbl_Tire_Model_Selection
             Dim g As Graphics = .CreateGraphics
             Dim proposedSize As SizeF = g.MeasureString(proposedTitle, .Font)
+            g.Dispose()
             ' Centres the label, e.g. (400 - 6 - 200) \ 2 = 97 for a 400-wide dialog and a
             ' 200-wide title.
             .Location = New Point((Tire_Selection_Dialog.Width - 6 - proposedSize.Width) \ 2, .Location.Y)
@@ -96,7 +99,7 @@ Public Class TireModeSideBar
                     If Not NewTires(i).tObj Is Nothing Then
 
 
-                        Dim NewName = NewTires(i).tObj.DisplayName(OldTireArray(i).presId)
+                        Dim NewName = NewTires(i).tObj.DisplayName(NewTires(i).presId)
 
 
                         ' The tire's own mu is kept in tGlobalMu, which Global Mu and session load
@@ -121,6 +124,7 @@ Public Class TireModeSideBar
             TireSelectionPanel1.SetTireCheckboxes(TireChanged)
 
         End If
+        Tire_Selection_Dialog.Dispose()
         ' Listeners are notified even when the dialog is cancelled.
         TireSelectionPanel1.common.RaiseDataChanged()
 
