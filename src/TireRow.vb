@@ -144,7 +144,6 @@ Public Class TireRow
         Dim tm As TA_Tire = TireRowInfo.tObj.Items(TireRowInfo.presId)
         Dim err$ = tm.Zero_Coeff_Errs
         If "" <> err Then err = "Missing " & err & " coefficients"
-        err = ""
         ErrorProvider1.SetError(Me, err)
 
     End Sub
