@@ -161,7 +161,7 @@ Public Class TireSelectionPanel
                                     Dim line As TireLine = viz.graph.Line(i1)
                                     Dim tindex = line.tireIndex
 
-                                    If tindex < UBound(common.tires) AndAlso common.tires(tindex) IsNot Nothing Then
+                                    If tindex <= UBound(common.tires) AndAlso common.tires(tindex) IsNot Nothing Then
                                         use(tindex) = True
                                     End If
                                 Next
@@ -190,7 +190,7 @@ Public Class TireSelectionPanel
             For Each cobject As Control In tab.Controls
                 If TypeOf (cobject) Is TORDENEX_Grid2 Then
                     Dim grid As TORDENEX_Grid2 = DirectCast(cobject, TORDENEX_Grid2)
-                    For ix = 0 To (grid._columns * grid._rows)
+                    For ix = 0 To (grid._columns * grid._rows) - 1
                         For Each child In grid(ix).Controls
                             If TypeOf (child) Is QUASATOR_GraphVisualization Then
                                 Dim viz As QUASATOR_GraphVisualization = DirectCast(child, QUASATOR_GraphVisualization)
