@@ -222,7 +222,7 @@ Public Class Tireopt_LineAppearance
     Public WriteOnly Property MarkerSpecific() As Integer
         Set(ByVal value As Integer)
             markerIndexed = False
-            If value > UBound(SettingsInstance.tire_positionMarker) Then
+            If value > UBound(Plot_XY.MarkerType) Then
                 ShowError("Tireopt_LineAppearance.MarkerIndex Value=" & value _
                         & vbNewLine & Clean_StackTrace(Environment.StackTrace), Nothing)
                 value = UBound(SettingsInstance.tire_positionMarker)
@@ -334,7 +334,7 @@ Public Class Tireopt_LineAppearance
     Public Function Clone() As Object Implements ICloneable.Clone
         Dim res As Tireopt_LineAppearance
         ' MemberwiseClone copies width, size and the pen reference. The setters below then give
-        ' the clone its own pen. Unlike the constructors, no PreferencesChanged handler is added
+        ' the clone its own pen. As in the constructors, a PreferencesChanged handler is added
         ' for the clone.
         res = MemberwiseClone()
         res.isVehicleMode = isVehicleMode
@@ -353,6 +353,7 @@ Public Class Tireopt_LineAppearance
         Else : res.MarkerSpecific = marker_spec
         End If
         res.common = common
+        AddHandler Singletons.SettingsInstance.PreferencesChanged, AddressOf res.PrefUpdate
         Return res
     End Function
 
@@ -430,6 +431,7 @@ Public Class Tireopt_LineAppearance
         Set(ByVal value As Integer)
             _lineWidth = value
             custom_width = True
+            penDirty = True
             ' Zero or less reverts to the default width; the stored value is kept but ignored.
             If value <= 0 Then custom_width = False
         End Set
