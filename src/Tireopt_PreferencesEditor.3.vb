@@ -32,6 +32,7 @@ Partial Public Class Tireopt_PreferencesEditor
     If Not demoPlotVis Is Nothing Then
       If plot_FontDemo.Controls.Contains(demoPlotVis) Then
         plot_FontDemo.Controls.Remove(demoPlotVis)
+        demoPlotVis.Dispose()
       End If
     End If
     demoPlotVis = New QUASATOR_GraphVisualization(demoPlot)
@@ -143,6 +144,7 @@ Partial Public Class Tireopt_PreferencesEditor
     ' Usable width is the label width minus its margins, e.g. 300 - 3 - 3 = 294 pixels.
     StringLegth = (Lbl.Size.Width - Lbl.Margin.Left) - Lbl.Margin.Right
     LabelSize = g.MeasureString(FileName, Lbl.Font)
+    g.Dispose()
     ' A separate string is needed because TextFormatFlags.ModifyString writes the shortened text
     ' into the passed string in place. Without the copy, the caller's string would be altered.
     filename_short = String.Copy(FileName)
@@ -225,6 +227,8 @@ Partial Public Class Tireopt_PreferencesEditor
       Catch ex As Exception
         Dim ErrMsg As String = "Error reading QUASATOR TireAnalyzer Settings file:" & vbCrLf & filedialog.FileName
         Util.ShowError(ErrMsg, ex)
+      Finally
+        file.Close()
       End Try
     End If
   End Sub
@@ -239,8 +243,11 @@ Partial Public Class Tireopt_PreferencesEditor
       Try
         ' SaveFileDialog.OpenFile creates the file, or overwrites an existing one.
         Dim file As IO.BinaryWriter = New IO.BinaryWriter(filedialog.OpenFile)
-        _prefs.WritePreferences(file)
-        file.Close()
+        Try
+          _prefs.WritePreferences(file)
+        Finally
+          file.Close()
+        End Try
         Compact_Filename_to_Label(lbl_Preference_FN, filedialog.FileName)
         UpdateGUIFromData()
       Catch ex As Exception
@@ -254,8 +261,11 @@ Partial Public Class Tireopt_PreferencesEditor
     If IO.File.Exists(energyFileName) Then
       Try
         Dim file As IO.BinaryReader = New IO.BinaryReader(New IO.FileStream(energyFileName, IO.FileMode.Open))
-        _prefs.ReadPreferences(file)
-        file.Close()
+        Try
+          _prefs.ReadPreferences(file)
+        Finally
+          file.Close()
+        End Try
         Compact_Filename_to_Label(lbl_Preference_FN, energyFileName)
         UpdateGUIFromData()
       Catch ex As Exception
@@ -288,8 +298,11 @@ Partial Public Class Tireopt_PreferencesEditor
     Try
       If result = Windows.Forms.DialogResult.Yes Then
         Dim file As IO.BinaryReader = New IO.BinaryReader(New IO.FileStream(filedialog.FileName, IO.FileMode.Open))
-        _prefs.ReadPreferences(file)
-        file.Close()
+        Try
+          _prefs.ReadPreferences(file)
+        Finally
+          file.Close()
+        End Try
         Compact_Filename_to_Label(lbl_Preference_FN, filedialog.FileName)
         UpdateGUIFromData()
       End If
