@@ -508,7 +508,7 @@ Public Class Tireopt_Settings
     End Sub
 
     Public Function DoEditDialog(ByVal openTo As PrefPage) As Integer
-        Dim PrefDialog As New Tireopt_PreferencesEditor
+        Using PrefDialog As New Tireopt_PreferencesEditor
         Dim oldUseTireDBPath As Boolean
         Dim oldTireDbPath, oldTireDbFile As String
         Dim continueSearch As Boolean
@@ -599,28 +599,31 @@ Public Class Tireopt_Settings
         SetTo(PrefDialog.Prefs)
         Update_Global()
         RaiseEvent PreferencesChanged(Me)
+        End Using
         Return RetCode
     End Function
 
     Public Sub ShowGraphTitleOptions()
-        Dim title_dlg As New GraphTitleFormat
+        Using title_dlg As New GraphTitleFormat
 
-        title_dlg.FormatString = Me(0)
-        ' The event fires only when the dialog returns OK.
-        If title_dlg.ShowDialog() = DialogResult.OK Then
-            Me(0) = title_dlg.FormatString
-            RaiseEvent PreferencesChanged(Me)
-        End If
+            title_dlg.FormatString = Me(0)
+            ' The event fires only when the dialog returns OK.
+            If title_dlg.ShowDialog() = DialogResult.OK Then
+                Me(0) = title_dlg.FormatString
+                RaiseEvent PreferencesChanged(Me)
+            End If
+        End Using
     End Sub
 
     Public Sub ShowGraphSubtitleOptions()
-        Dim title_dlg As New GraphTitleFormat
+        Using title_dlg As New GraphTitleFormat
 
-        title_dlg.FormatString = Me(1)
-        If title_dlg.ShowDialog() = DialogResult.OK Then
-            Me(1) = title_dlg.FormatString
-            RaiseEvent PreferencesChanged(Me)
-        End If
+            title_dlg.FormatString = Me(1)
+            If title_dlg.ShowDialog() = DialogResult.OK Then
+                Me(1) = title_dlg.FormatString
+                RaiseEvent PreferencesChanged(Me)
+            End If
+        End Using
     End Sub
 
     Public Sub SetTo(ByVal pref As Tireopt_Settings)
