@@ -57,7 +57,7 @@ Public Class ToeCSSlopeLine
 
     ''' <summary>
     ''' Steps the slip angle diff by 0.0001 until the summed lateral force, held in sa, is within
-    ''' 0.1 of pounds. diff wraps to 0 once it goes past 4. The toe settings add fixed offsets to
+    ''' 0.1 of pounds. The search stops once diff goes past 4. The toe settings add fixed offsets to
     ''' diff.
     ''' </summary>
     Sub test(pounds As Double, toe As Integer)
@@ -89,7 +89,7 @@ Public Class ToeCSSlopeLine
                 diff = diff + 0.0001
             End If
             If diff > 4 Then
-                diff = 0
+                Exit Do
             End If
 
             Select Case toe
@@ -108,6 +108,8 @@ Public Class ToeCSSlopeLine
                 Case 5
                     sa = (backFunc(frontLoad, diff - 0.561, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                     Exit Select
+                Case Else
+                    Exit Do
             End Select
             Util.Is_Infin_NaN(sa, Nothing, 0)
         Loop
@@ -125,7 +127,7 @@ Public Class ToeCSSlopeLine
                 Exit Select
             Case 3
                 csLower = (backFunc(frontLoad, diff + 0.561 - 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
-                csHigher = (backFunc(frontLoad, diff + 0.561 + 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, backC, frontSa, backSr, v, omega, backMu, True))
+                csHigher = (backFunc(frontLoad, diff + 0.561 + 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                 Exit Select
             Case 4
                 csLower = (backFunc(frontLoad, diff - 0.264 - 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
