@@ -77,7 +77,7 @@ Module Util
         ' decade, so 0.05 gives -2 and 250 gives 2.
         E = Math.Floor(Math.Log10(Dbl))
         Select Case E
-            Case Is < -10
+            Case Is < -9
                 F_E = zForm.Substring(0, Dig + 1) & "e00"
             Case -9 To -4
                 ' The scientific pattern keeps one integer digit. "e0" prints at least one
@@ -303,10 +303,8 @@ Module Util
                     J += 1
                 End If
             Next I
-            If J < UBound(A) Then
-                If Not Keep_StackTrace_Line(A(J)) Then
-                    J -= 1
-                End If
+            If J <= UBound(A) Then
+                J -= 1
             End If
             If J > UBound(A) Then J = UBound(A)
 
@@ -572,9 +570,10 @@ Module Util
         Dim P As String = My.Settings.Debug_Path
         If "" = P Then
             P = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        Else
+            ' Debug_Path holds the last chosen file name, so its folder becomes the starting folder.
+            P = System.IO.Path.GetDirectoryName(P)
         End If
-        ' Debug_Path holds the last chosen file name, so its folder becomes the starting folder.
-        P = System.IO.Path.GetDirectoryName(P)
         If System.IO.Directory.Exists(P) Then
             diag.InitialDirectory = P
         End If
