@@ -46,6 +46,11 @@ Public Class VehMode_StateSummary
     End Sub
     Private Sub CommonNew()
         AddHandler Singletons.UpdateSessionEvent, AddressOf CommonDataChanged
+        AddHandler Me.Disposed, AddressOf ControlDisposed
+    End Sub
+    Private Sub ControlDisposed(sender As Object, e As System.EventArgs)
+        RemoveHandler Singletons.UpdateSessionEvent, AddressOf CommonDataChanged
+        If common IsNot Nothing Then RemoveHandler common.events.DataChangedEvent, AddressOf DataChangedHandler
     End Sub
     Private Sub CommonDataChanged(sender As Object, e As System.EventArgs)
         DataChangedHandler(common)
@@ -92,7 +97,7 @@ Public Class VehMode_StateSummary
 
         If tSVD IsNot Nothing Then
 
-            lbl_Title.Text = "Evaluated Tire States - " & common.GetCurrentState.turnLocationName
+            lbl_Title.Text = "Evaluated Tire States - " & tSVD.turnLocationName
             load_LF.Text = FormatDouble(tSVD.load(0))
             load_RF.Text = FormatDouble(tSVD.load(1))
             load_LR.Text = FormatDouble(tSVD.load(2))
