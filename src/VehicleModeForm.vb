@@ -193,12 +193,12 @@ Public Class VehicleModeForm
             ResultsTabs.TabPages.Clear()
 
             ' This check runs after the result tabs were cleared. On return the tabs stay empty
-            ' and current_analysis still holds the previous index, so picking that same analysis
-            ' again will not rebuild it.
+            ' and current_analysis is reset to -1, so picking any analysis again rebuilds it.
             If (TypeOf analyses.ElementAt(new_analysis) Is FullCornerAnalysis) Then
                 If VM_Sidebar.VehicleStatesPanel1.VehicleStatesTabs.TabCount < 2 Then
                     MsgBox("Full Corner Analysis needs at least 2 Vehicle States")
                     ChangingAnalysis = False
+                    current_analysis = -1
                     Call ResumeLayout()
                     Return
                 End If
@@ -505,7 +505,9 @@ Public Class VehicleModeForm
                 lop.rbut_Pure.Checked = common.isPure
                 lop.rbut_Combined.Checked = Not (common.isPure)
 
+                Dim previousImage As Image = lop.PictureBox2.Image
                 lop.PictureBox2.Image = RenderCorneringForces(25, CarPic.GetImage())
+                If previousImage IsNot Nothing Then previousImage.Dispose()
 
                 lop.UpdateDisplay()
 
@@ -521,7 +523,9 @@ Public Class VehicleModeForm
                 lop.rbut_Pure.Checked = common.isPure
                 lop.rbut_Combined.Checked = Not (common.isPure)
 
+                Dim previousImage As Image = lop.PictureBox2.Image
                 lop.PictureBox2.Image = RenderCorneringForces(25, CarPic.GetImage())
+                If previousImage IsNot Nothing Then previousImage.Dispose()
 
                 lop.UpdateDisplay()
 
@@ -618,6 +622,7 @@ Public Class VehicleModeForm
                 ResultsTabs.ResumeLayout()
             End If
         Catch ex As Exception
+            ResultsTabs.ResumeLayout()
             ShowError("StatusBarChangeResultsTabs", ex)
         End Try
 
