@@ -149,7 +149,7 @@ Public Partial Class VehicleStateEditor
         vm_form.ResultsTabs.SuspendLayout()
         Dim grid As TORDENEX_Grid2 = CurrentGrid()
 
-        If grid Is Nothing Then Exit Sub
+        If grid Is Nothing Then vm_form.ResultsTabs.ResumeLayout() : Exit Sub
 
         ' contourDataChanged is indexed by grid slot here, not by wheel.
         For index As Integer = 0 To grid.slotLength - 1 Step 1
@@ -269,7 +269,7 @@ Public Partial Class VehicleStateEditor
         ' An empty or unknown name is added as its own item ahead of "Custom" so it can be
         ' selected.
         If Len(corner_name) = 0 Or found < 0 Then
-            CornerBox.Items.Add(corner_name)
+            If CornerBox.Items.IndexOf(corner_name) < 0 Then CornerBox.Items.Add(corner_name)
             CornerBox.Items.Remove("Custom")
             CornerBox.SelectedItem = corner_name
             CornerBox.Items.Add("Custom")
@@ -280,7 +280,7 @@ Public Partial Class VehicleStateEditor
         name = name.Trim()
         found = LocationBox.FindString(name)
         If Len(name) = 0 Or found < 0 Then
-            LocationBox.Items.Add(name)
+            If LocationBox.Items.IndexOf(name) < 0 Then LocationBox.Items.Add(name)
             LocationBox.Items.Remove("Custom")
             LocationBox.SelectedItem = name
             LocationBox.Items.Add("Custom")
