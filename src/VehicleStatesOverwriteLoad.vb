@@ -42,6 +42,7 @@ Public Class VehicleStatesOverwriteLoad
             Dim dlg As DialogResult
 
             dlg = VStateSuffix.ShowDialog()
+            VStateSuffix.Dispose()
             If DialogResult.OK = dlg Then
                 ' Yes tells the caller to add. A cancelled suffix dialog returns Cancel, the same
                 ' result as the Cancel button.
