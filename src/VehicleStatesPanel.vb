@@ -170,7 +170,7 @@ Public Class VehicleStatesPanel
                     ' tabs.
                     If (graphVis.previousIndex <> -1 And graphVis.previousIndex < graphVis.zoomViews.Length) Then
                         graphVis.zoomViews(graphVis.previousIndex) = CType(graphVis.View.Clone, QUASATOR_GraphViewSettings)
-                    ElseIf (graphVis.previousIndex <> -1 And pastStateIndex < graphVis.zoomViews.Length) Then
+                    ElseIf (pastStateIndex <> -1 And pastStateIndex < graphVis.zoomViews.Length) Then
                         graphVis.zoomViews(pastStateIndex) = CType(graphVis.View.Clone, QUASATOR_GraphViewSettings)
                     ElseIf (oldStateIndex <> -1 And oldStateIndex < graphVis.zoomViews.Length) Then
                         graphVis.zoomViews(oldStateIndex) = CType(graphVis.View.Clone, QUASATOR_GraphViewSettings)
@@ -229,7 +229,7 @@ Public Class VehicleStatesPanel
         Dim cnt As Integer = 0
 
         Try
-            Dim stream As New IO.StreamReader(path)
+            Using stream As New IO.StreamReader(path)
 
             line = stream.ReadLine
             tokens = line.Split(",")
@@ -290,16 +290,16 @@ Public Class VehicleStatesPanel
                     tokens = line.Split(",")
 
                     ' Token 0 is the corner label. Corners come in the order LF, RF, LR, RR.
-                    st.load(i) = Double.Parse(tokens(1))
-                    st.slipAngle(i) = Double.Parse(tokens(2))
-                    st.camber(i) = Double.Parse(tokens(3))
+                    st.load(i) = Double.Parse(tokens(1), Globalization.CultureInfo.InvariantCulture)
+                    st.slipAngle(i) = Double.Parse(tokens(2), Globalization.CultureInfo.InvariantCulture)
+                    st.camber(i) = Double.Parse(tokens(3), Globalization.CultureInfo.InvariantCulture)
                     ' Camber of the left corners (0 and 2) is stored in the file with the opposite
                     ' sign. The save routine negates the same two corners, so saving and then
                     ' loading gives back the same values.
                     If i = 0 Or i = 2 Then
                         st.camber(i) = -st.camber(i)
                     End If
-                    st.slipRatio(i) = Double.Parse(tokens(4))
+                    st.slipRatio(i) = Double.Parse(tokens(4), Globalization.CultureInfo.InvariantCulture)
                 Next
 
                 errmsg = "No 'CG STATE, AX, AY, AZ, SPEED' line found"
@@ -314,15 +314,15 @@ Public Class VehicleStatesPanel
                 tokens = line.Split(",")
                 ' The values line is " , AX, AY, AZ, SPEED". Token 1 is longitudinal, 2 lateral
                 ' and 4 speed; AZ is not read.
-                st.speed = Double.Parse(tokens(4))
-                st.lateralAcceleration = Double.Parse(tokens(2))
-                st.longitudinalAcceleration = Double.Parse(tokens(1))
+                st.speed = Double.Parse(tokens(4), Globalization.CultureInfo.InvariantCulture)
+                st.lateralAcceleration = Double.Parse(tokens(2), Globalization.CultureInfo.InvariantCulture)
+                st.longitudinalAcceleration = Double.Parse(tokens(1), Globalization.CultureInfo.InvariantCulture)
 
                 states.Add(st)
 
             Loop
 
-            stream.Close()
+            End Using
 
         Catch exp As Exception
             MsgBox("Error Reading vehicle states CSV file named:" & vbCrLf & path & vbCrLf & errmsg _
@@ -348,6 +348,7 @@ Public Class VehicleStatesPanel
         ' Yes means read from a file; any other result except Cancel means the clipboard.
         Dim frm As New VehicleStatesOverwriteLoad(1)
         dr = frm.ShowDialog()
+        frm.Dispose()
 
         If (dr = Windows.Forms.DialogResult.Cancel) Then
             Exit Sub
@@ -358,6 +359,7 @@ Public Class VehicleStatesPanel
         If VehicleStatesTabs.TabCount > 0 Then
             Dim frm2 As New VehicleStatesOverwriteLoad(0)
             drOverwrite = frm2.ShowDialog()
+            frm2.Dispose()
             If (drOverwrite = Windows.Forms.DialogResult.Cancel) Then
                 Exit Sub
             End If
@@ -370,9 +372,10 @@ Public Class VehicleStatesPanel
             Dim directorypath As String = My.Settings.ReadData_Path
             If ("" = directorypath) Then
                 directorypath = (Util.ApplicationData_Dir + "\Templates")
+            Else
+                ' The setting holds the last chosen file name, so only its directory is used.
+                directorypath = IO.Path.GetDirectoryName(directorypath)
             End If
-            ' The setting holds the last chosen file name, so only its directory is used.
-            directorypath = IO.Path.GetDirectoryName(directorypath)
             If (IO.Directory.Exists(directorypath)) Then
                 loadDialog.InitialDirectory = directorypath
             End If
@@ -658,6 +661,9 @@ Public Class VehicleStatesPanel
         Dim directorypath As String = String.Copy(My.Settings.SaveData_Path)
         If ("" = directorypath) Then
             directorypath = Util.ApplicationData_Dir
+        ElseIf Not IO.Directory.Exists(directorypath) Then
+            ' The setting holds the last saved file name, so only its directory is used.
+            directorypath = IO.Path.GetDirectoryName(directorypath)
         End If
         If (IO.Directory.Exists(directorypath)) Then
             SaveDialog.InitialDirectory = directorypath
@@ -693,18 +699,19 @@ Public Class VehicleStatesPanel
         For i As Integer = 0 To common.StateCount - 1
 
             Dim state As StateVariables_Double = common.GetState(i)
+            Dim inv As IFormatProvider = Globalization.CultureInfo.InvariantCulture
 
             ' The reader takes the state name from between the brackets.
             PrintLine(hwndSpeedometer, "[" & state.turnLocationName & "],Vertical Load,Slip Angle,Camber,Slip Ratio")
             ' Left camber is written negated. This mirrors the sign flip the reader applies to
             ' corners 0 and 2.
-            PrintLine(hwndSpeedometer, "Left Front, " & state.load(0) & ", " & state.slipAngle(0) & ", " & -state.camber(0) & ", " & state.slipRatio(0))
-            PrintLine(hwndSpeedometer, "Right Front, " & state.load(1) & ", " & state.slipAngle(1) & ", " & state.camber(1) & ", " & state.slipRatio(1))
-            PrintLine(hwndSpeedometer, "Left Rear, " & state.load(2) & ", " & state.slipAngle(2) & ", " & -state.camber(2) & ", " & state.slipRatio(2))
-            PrintLine(hwndSpeedometer, "Right Rear, " & state.load(3) & ", " & state.slipAngle(3) & ", " & state.camber(3) & ", " & state.slipRatio(3))
+            PrintLine(hwndSpeedometer, "Left Front, " & state.load(0).ToString(inv) & ", " & state.slipAngle(0).ToString(inv) & ", " & (-state.camber(0)).ToString(inv) & ", " & state.slipRatio(0).ToString(inv))
+            PrintLine(hwndSpeedometer, "Right Front, " & state.load(1).ToString(inv) & ", " & state.slipAngle(1).ToString(inv) & ", " & state.camber(1).ToString(inv) & ", " & state.slipRatio(1).ToString(inv))
+            PrintLine(hwndSpeedometer, "Left Rear, " & state.load(2).ToString(inv) & ", " & state.slipAngle(2).ToString(inv) & ", " & (-state.camber(2)).ToString(inv) & ", " & state.slipRatio(2).ToString(inv))
+            PrintLine(hwndSpeedometer, "Right Rear, " & state.load(3).ToString(inv) & ", " & state.slipAngle(3).ToString(inv) & ", " & state.camber(3).ToString(inv) & ", " & state.slipRatio(3).ToString(inv))
             PrintLine(hwndSpeedometer, "CG STATE, AX, AY, AZ, SPEED, ")
             ' The AZ column is left empty so speed stays token 4, as the reader expects.
-            PrintLine(hwndSpeedometer, " , " & state.longitudinalAcceleration.ToString & ", " & state.lateralAcceleration.ToString & ", , " & state.speed.ToString)
+            PrintLine(hwndSpeedometer, " , " & state.longitudinalAcceleration.ToString(inv) & ", " & state.lateralAcceleration.ToString(inv) & ", , " & state.speed.ToString(inv))
 
         Next
 
@@ -716,6 +723,7 @@ Public Class VehicleStatesPanel
         For Each tp As TabPage In VehicleStatesTabs.TabPages
             len = len + Graphics.MeasureString(tp.Text, VehicleStatesTabs.Font).Width + 44
         Next
+        Graphics.Dispose()
     End Sub
     Private Sub VehicleStatesTabs_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles VehicleStatesTabs.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
