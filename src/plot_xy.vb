@@ -91,8 +91,8 @@ Public Class Plot_XY
                 Pts(3).Y = Y - halfSize
                 g.FillPolygon(P.Brush, Pts)
             Case MarkerTypes.Cross
-                g.DrawLine(P, X, Y - halfSize, X, Y + halfSize)
-                g.DrawLine(P, X - diagSize, Y + diagSize, X + diagSize, Y + diagSize)
+                g.DrawLine(P, X - diagSize, Y - diagSize, X + diagSize, Y + diagSize)
+                g.DrawLine(P, X - diagSize, Y + diagSize, X + diagSize, Y - diagSize)
             Case MarkerTypes.Asterisk
                 g.DrawLine(P, X - halfSize, Y, X + halfSize, Y)
                 g.DrawLine(P, X, Y - halfSize, X, Y + halfSize)
@@ -307,13 +307,17 @@ Public Class Plot_XY
             End If
 
             ' Find the extents of all active lines
-            Dim curLine As QUASATOR_DataProviderInterface = graph.Line(0)
-            Dim firstTireLine As TireLine = graph.Line(0)
+            Dim firstActive As Integer = 0
+            While firstActive < graph.LineCount - 1 AndAlso Not graph.Line(firstActive).IsActive
+                firstActive += 1
+            End While
+            Dim curLine As QUASATOR_DataProviderInterface = graph.Line(firstActive)
+            Dim firstTireLine As TireLine = TryCast(graph.Line(0), TireLine)
             Dim maxX As Double = curLine.XMax
             Dim maxY As Double = curLine.YMax
             Dim minX As Double = curLine.XMin
             Dim minY As Double = curLine.YMin
-            For lineNo As Integer = 1 To graph.LineCount - 1
+            For lineNo As Integer = firstActive + 1 To graph.LineCount - 1
                 curLine = graph.Line(lineNo)
                 If curLine.IsActive Then
                     If curLine.XMax > maxX Then maxX = curLine.XMax
@@ -481,6 +485,7 @@ Public Class Plot_XY
                 title = QUASATOR_WrapString(g, title, titleFont, CInt(rc.Width))
                 Dim titleBrush As New SolidBrush(Color.Black)
                 g.DrawString(title, titleFont, titleBrush, rc, format)
+                titleBrush.Dispose()
                 textSize = g.MeasureString(title, titleFont, New SizeF(rc.Width, rc.Height))
                 ' The measured height of the wrapped title is taken off the top.
                 rc.Y = rc.Y + textSize.Height
@@ -507,7 +512,7 @@ Public Class Plot_XY
             Dim yRect As New RectangleF(0, 0, rc.Height - xLabelSize.Height, rc.Width)
             yLabel = QUASATOR_WrapString(g, yLabel & yValue, labelFont, CInt(yRect.Width))
             g.DrawString(yLabel, labelFont, labelBrush, yRect, format)
-            textSize = g.MeasureString(yLabel & yValue, labelFont, New SizeF(yRect.Width, yRect.Height))
+            textSize = g.MeasureString(yLabel, labelFont, New SizeF(yRect.Width, yRect.Height))
             ' The transform is undone in reverse order, so later drawing uses the original
             ' coordinates.
             g.RotateTransform(90)
@@ -527,6 +532,8 @@ Public Class Plot_XY
             rc.Height = rc.Height - textSize.Height
         End If
         g.SmoothingMode = smoothing
+        labelBrush.Dispose()
+        labelFont.Dispose()
         Return rc
     End Function
 
@@ -3283,12 +3290,10 @@ Public Class Plot_XY
                                 lineColor = graph.Line(line).Appearance.color_spec
                                 curLine.Appearance.Pen.Color = graph.Line(line).Appearance.color_spec
                             End If
-                            If curLine.Appearance.LineType = LineTypes.None Then
-                                curLine.Appearance.LineColor = System.Drawing.Color.Transparent
-                            End If
                             Try
                                 curLine.Appearance.LineColor = lineColor
-                                gFore.DrawLines(curLine.Appearance.Pen, curPoint)
+                                ' A line of type None draws no polyline; its markers keep the line colour.
+                                If curLine.Appearance.LineType <> LineTypes.None Then gFore.DrawLines(curLine.Appearance.Pen, curPoint)
                             Catch ex As Exception
                                 Util.ShowError("Plot_XY.DrawGraphDirect_3", ex)
                             End Try
@@ -3325,13 +3330,14 @@ Public Class Plot_XY
                                     If MsgBox("pointsTurnedOnArray Is Nothing: " & Util.Clean_StackTrace(Environment.StackTrace), MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
                                         Return Nothing
                                     End If
+                                Else
+                                    For i = 0 To CType(graph, TireGraph).pointsTurnedOnArray.Length - 1
+                                        If CType(graph, TireGraph).pointsTurnedOnArray(i) = False Then
+                                            allPointsSelected = False
+                                            Exit For
+                                        End If
+                                    Next
                                 End If
-                                For i = 0 To CType(graph, TireGraph).pointsTurnedOnArray.Length - 1
-                                    If CType(graph, TireGraph).pointsTurnedOnArray(i) = False Then
-                                        allPointsSelected = False
-                                        Exit For
-                                    End If
-                                Next
                             End If
                         End If
 
@@ -3348,10 +3354,11 @@ Public Class Plot_XY
                                         ' With a partial selection, points switched on get a
                                         ' filled circle and the rest an open circle, both in
                                         ' the line pen, whatever the line's own marker type.
-                                        ' pointsTurnedOnArray is indexed by marker number. A
-                                        ' shorter array raises here, and the Catch below
-                                        ' reports it once per marker.
-                                        If CType(graph, TireGraph).pointsTurnedOnArray(pointNo) And allPointsSelected = False Then
+                                        ' pointsTurnedOnArray is indexed by marker number and
+                                        ' read only with a partial selection. A shorter array
+                                        ' then raises here, and the Catch below reports it once
+                                        ' per marker.
+                                        If allPointsSelected = False AndAlso CType(graph, TireGraph).pointsTurnedOnArray(pointNo) Then
                                             DrawPointAt(gFore, xCord, yCord, iLine.Appearance.Pen, MarkerTypes.Circle, iLine.Appearance.MarkerSize)
                                             If Not CType(graph, TireGraph)(1).IndexOf("All Pressures Selected") = -1 Then
                                                 CType(graph, TireGraph)(1) = CType(graph, TireGraph)(1).Replace("All Pressures Selected", "User Selected Pressures")
@@ -3602,7 +3609,7 @@ Public Class Plot_XY
         g.SmoothingMode = SmoothingMode.None
         Dim iPen As New Pen(clr, lineWidth)
         Dim yValue As Integer = CInt((bounds.Height) / 2 + bounds.Top)
-        If lineType >= 0 Then
+        If lineType >= 0 AndAlso lineType <> LineTypes.None Then
             iPen.DashStyle = CType(lineType, DashStyle)
             g.DrawLine(iPen, bounds.Left, yValue, bounds.Right, yValue)
         End If
