@@ -95,8 +95,9 @@ Public Class Gains_PeratoGraph
             Return common
         End Get
         Set(ByVal value As CommonData)
-            ' Every non-null assignment adds another DataChangedEvent handler, and none is removed
-            ' here. Assigning Nothing only clears the field.
+            ' Each assignment moves the DataChangedEvent handler to the new data. Assigning
+            ' Nothing only removes it.
+            If common IsNot Nothing Then RemoveHandler common.events.DataChangedEvent, AddressOf UpdateHandler
             common = value
             If value IsNot Nothing Then
                 AddHandler common.events.DataChangedEvent, AddressOf UpdateHandler
