@@ -189,16 +189,16 @@ Public Class MainApplication
                     PrefCFN = TA_Pref_FN
                 End If
                 If File.Exists(PrefCFN) Then
-                    Dim bw As BinaryReader = New BinaryReader(New FileStream(PrefCFN, FileMode.Open))
-                    app_settings.ReadPreferences(bw)
-                    bw.Close()
+                    Using bw As BinaryReader = New BinaryReader(New FileStream(PrefCFN, FileMode.Open))
+                        app_settings.ReadPreferences(bw)
+                    End Using
                 Else
                     app_settings.SetToDefaults()
                 End If
             Catch ex As Exception
-                ' A failed read is only logged. Update_Global below still runs with whatever
-                ' values were read up to that point.
+                ' A failed read is logged, and Update_Global below runs with the built-in defaults.
                 WriteErrorLog("Main load preferences: " & PrefCFN, ex)
+                app_settings.SetToDefaults()
             End Try
 
             ' Copy the preference waits and measures to the global values
