@@ -35,7 +35,9 @@ Public Class QUASATOR_PrintableControl
                     Exit Select
             End Select
 
-            g.DrawString(tb.Text, tb.Font, New SolidBrush(tb.ForeColor), New RectangleF(CSng(bounds.X), CSng(bounds.Y), CSng(bounds.Width), CSng(bounds.Height)), sf)
+            Using br As New SolidBrush(tb.ForeColor)
+                g.DrawString(tb.Text, tb.Font, br, New RectangleF(CSng(bounds.X), CSng(bounds.Y), CSng(bounds.Width), CSng(bounds.Height)), sf)
+            End Using
             sf.Dispose()
             Return True
 
