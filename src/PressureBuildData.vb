@@ -539,10 +539,11 @@ Public Class PressureBuildData
         Dim path As String = My.Settings.SaveData_Path
         If "" = path Then
             path = Util.ApplicationData_Dir
+        Else
+            ' SaveData_Path holds a full file name. Its directory seeds the dialog folder and its
+            ' file name seeds the suggested name.
+            path = System.IO.Path.GetDirectoryName(path)
         End If
-        ' SaveData_Path holds a full file name. Its directory seeds the dialog folder and its file
-        ' name seeds the suggested name.
-        path = System.IO.Path.GetDirectoryName(path)
         If Directory.Exists(path) Then CSVSaveDialog.InitialDirectory = path
         CSVSaveDialog.FileName = System.IO.Path.GetFileName(My.Settings.SaveData_Path)
         Dim ans As DialogResult = CSVSaveDialog.ShowDialog
@@ -699,7 +700,9 @@ Public Class PressureBuildData
             Dim sf As New StringFormat
             sf.Alignment = StringAlignment.Center
             ' Shifted 3 pixels down to sit roughly where the text box shows its text.
-            g.DrawString(tb.Text, tb.Font, New SolidBrush(tb.ForeColor), New RectangleF(bounds.X + c.Location.X, bounds.Y + c.Location.Y + 3, c.Size.Width, c.Size.Height), sf)
+            Using br As New SolidBrush(tb.ForeColor)
+                g.DrawString(tb.Text, tb.Font, br, New RectangleF(bounds.X + c.Location.X, bounds.Y + c.Location.Y + 3, c.Size.Width, c.Size.Height), sf)
+            End Using
             sf.Dispose()
             Return True
         Else
