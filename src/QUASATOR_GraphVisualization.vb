@@ -2906,7 +2906,9 @@ Public Class QUASATOR_GraphVisualization
         Dim barmsg As String = "Save All Tab Images Properties"
         If SaveGraphImageFormat = 0 Then barmsg = "Select Save Graph Image Format"
         Dim propForm As New SaveGraphProperties(Me, barmsg)
-        If propForm.ShowDialog <> DialogResult.OK Then Exit Sub
+        Dim propResult As DialogResult = propForm.ShowDialog
+        propForm.Dispose()
+        If propResult <> DialogResult.OK Then Exit Sub
         mnuEditGraphImageProperties.Text = "Edit Graph Image Properties [" + SaveGraph_Width.ToString + " x " + SaveGraph_Height.ToString + "]"
 
         Dim tc As TabcontrolADV
@@ -2986,6 +2988,7 @@ Public Class QUASATOR_GraphVisualization
         If propForm.ShowDialog = DialogResult.OK Then
             mnuEditGraphImageProperties.Text = "Edit Graph Image Properties [" + SaveGraph_Width.ToString + " x " + SaveGraph_Height.ToString + "]"
         End If
+        propForm.Dispose()
 
     End Sub
     ''' <summary>
