@@ -457,7 +457,7 @@ Partial Public Class Tireopt_PreferencesEditor
   '*******************************************************************************
   'misc
   Public Sub GetTireDataPath()
-    Dim fbd As New FolderBrowserDialog
+    Using fbd As New FolderBrowserDialog
     fbd.Description = "Select a root folder containing all the folders for the .tir tire files"
     fbd.RootFolder = Environment.SpecialFolder.MyComputer
     fbd.ShowNewFolderButton = False
@@ -473,6 +473,7 @@ Partial Public Class Tireopt_PreferencesEditor
     If fbd.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
     _prefs.Tire_DbPath = CStr(fbd.SelectedPath)
     Compact_Filename_to_Label(lbl_Tire_DB_Path, _prefs.Tire_DbPath)
+    End Using
   End Sub
   Private Sub btn_TireDataPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Tire_DB_Path.Click
     GetTireDataPath()
