@@ -534,6 +534,7 @@ Public Class Plot_XY
         g.SmoothingMode = smoothing
         labelBrush.Dispose()
         labelFont.Dispose()
+        format.Dispose()
         Return rc
     End Function
 
