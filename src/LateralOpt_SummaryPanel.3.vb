@@ -106,10 +106,11 @@ Partial Public Class LateralOpt_SummaryPanel
         Dim suggestedDatPath As String = My.Settings.SaveData_Path
         If "" = suggestedDatPath Then
             suggestedDatPath = Util.ApplicationData_Dir
+        Else
+            ' The setting holds a full file path, so only its directory is kept as the starting
+            ' folder.
+            suggestedDatPath = IO.Path.GetDirectoryName(suggestedDatPath)
         End If
-        ' The setting holds a full file path, so only its directory is kept as the starting
-        ' folder.
-        suggestedDatPath = IO.Path.GetDirectoryName(suggestedDatPath)
         ' If the folder no longer exists, InitialDirectory is left unset and the dialog picks its
         ' own default.
         If IO.Directory.Exists(suggestedDatPath) Then

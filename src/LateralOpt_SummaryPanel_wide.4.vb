@@ -20,10 +20,9 @@ Partial Public Class LateralOpt_SummaryPanel_wide
 
         ' An empty saved path falls back to the application data folder.
         Dim dir = My.Settings.SaveData_Path
-        If ("" = dir) Then dir = Util.ApplicationData_Dir
         ' GetDirectoryName drops the last path component, so the saved setting is treated as a
-        ' file path. The fallback folder is handled the same way.
-        dir = System.IO.Path.GetDirectoryName(dir)
+        ' file path. The fallback folder is used as it is.
+        If ("" = dir) Then dir = Util.ApplicationData_Dir Else dir = System.IO.Path.GetDirectoryName(dir)
 
         ' InitialDirectory is only set when the folder still exists; otherwise the dialog uses its
         ' own default.

@@ -357,8 +357,7 @@ Public Class TireAnalyzer_Session
 			openQuasatorDialog.Filter = "QUASATOR TireAnalyzer Session File (*.quasator)|*.quasator"
 			openQuasatorDialog.RestoreDirectory = True
 			Dim dir As String = My.Settings.Session_Path
-			If "" = dir Then dir = ApplicationData_Dir & "\Sessions"
-			dir = IO.Path.GetDirectoryName(dir)
+			If "" = dir Then dir = ApplicationData_Dir & "\Sessions" Else dir = IO.Path.GetDirectoryName(dir)
 
 			If Directory.Exists(dir) Then
 				openQuasatorDialog.InitialDirectory = dir
@@ -466,8 +465,7 @@ Public Class TireAnalyzer_Session
 
 
 			dir = My.Settings.Session_Path
-			If "" = dir Then dir = Util.ApplicationData_Dir & "\Sessions"
-			dir = IO.Path.GetDirectoryName(dir)
+			If "" = dir Then dir = Util.ApplicationData_Dir & "\Sessions" Else dir = IO.Path.GetDirectoryName(dir)
 
 			If Directory.Exists(dir) Then
 				saveQuasatorDialog.InitialDirectory = dir

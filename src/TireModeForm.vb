@@ -250,10 +250,9 @@ Public Class TireModeForm
         ofd.RestoreDirectory = True
 
         Dim fname As String = My.Settings.Template_Path
-        If "" = fname Then fname = Util.ApplicationData_Dir() & "\Templates"
-        ' The setting holds a file path, so its folder is used. For the fallback this yields the
-        ' application data directory itself, not Templates.
-        fname = Path.GetDirectoryName(fname)
+        ' The setting holds a file path, so its folder is used. The fallback is the Templates
+        ' folder itself.
+        If "" = fname Then fname = Util.ApplicationData_Dir() & "\Templates" Else fname = Path.GetDirectoryName(fname)
         If System.IO.Directory.Exists(fname) Then
             ofd.InitialDirectory = fname
         End If
@@ -283,8 +282,7 @@ Public Class TireModeForm
         sfd.RestoreDirectory = True
 
         Dim patch As String = My.Settings.Template_Path
-        If "" = patch Then patch = Util.ApplicationData_Dir() & "\Templates"
-        patch = Path.GetDirectoryName(patch)
+        If "" = patch Then patch = Util.ApplicationData_Dir() & "\Templates" Else patch = Path.GetDirectoryName(patch)
         If System.IO.Directory.Exists(patch) Then
             sfd.InitialDirectory = patch
         End If
