@@ -32,11 +32,13 @@ Public Class MainWindowTests
         Dim tm As TireModeForm = app.Main.tireMode
         Dim cd As CommonData = tm.CommonDataObject
         Dim tire As TireObject = app.Main.tireDB.tires(0)(0)
+        Dim graph As QUASATOR_GraphVisualization = NewGraph()
         cd.SetTire(0, tire, 1)
+        cd.SetTire(9, tire, 0)
         If cd.StateCount = 0 Then cd.AddState()
         cd.GetState(0).load(0) = 321
         cd.universalMu = 0.85
-        tm.AddResultsPage("Saved page")
+        tm.AddResultsPage("Saved page").GridObject(0).Contents = graph
         Dim pages As Integer = tm.ResultsTabs.TabCount
         Dim states As Integer = cd.StateCount
         Try
@@ -52,7 +54,10 @@ Public Class MainWindowTests
             Assert.Equal(321, cd.GetState(0).load(0))
             Assert.Equal(pages, app.Main.tireMode.ResultsTabs.TabCount)
             Assert.Equal(0.85, cd.universalMu)
+            ' The page's graph has a line of the last tire slot, so that tire's box stays checked.
+            Assert.True(app.Main.tireMode.TireModeSideBar1.TireSelectionPanel1.CheckBox10.Checked)
         Finally
+            app.Main.tireMode.CommonDataObject.SetTire(9, Nothing, 0)
             File.Delete(fn)
         End Try
     End Sub
@@ -185,5 +190,15 @@ Public Class MainWindowTests
         Assert.Equal(150, cd.GetCurrentState().load(1))
         Assert.True(app.Main.tireMode.ResultsTabs.TabCount >= 1)
         Assert.Equal(1, app.Main.vehicleMode.CommonDataObject.StateCount)
+        ' A comma-decimal culture reads the file's version 2.4 as 2.04 too.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim prog As String = "", version As Double
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            TireAnalyzer_Session.SessionFile_Version(Util.GetAppPath() & "\Session\DefaultSession.quasator", prog, version)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal(2.04, version)
     End Sub
 End Class

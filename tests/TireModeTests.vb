@@ -85,12 +85,14 @@ Public Class TireModeTests
     <Fact>
     Public Sub TireCheckboxShowsAndHidesThatTiresCurves()
         Dim graph As TireGraph = Define(0, 0)
-        Plot(graph)
+        Dim grid As TORDENEX_Grid2 = DirectCast(Plot(graph).Parent.Parent, TORDENEX_Grid2)
         Find(Of CheckBox)("CheckBox1").Checked = False
         Assert.False(graph.Line(0).IsActive)
         Assert.True(graph.Line(1).IsActive)
         Find(Of CheckBox)("CheckBox1").Checked = True
         Assert.True(graph.Line(0).IsActive)
+        ' The redraw visits the page's cells and adds no slot past them.
+        Assert.Equal(grid._columns * grid._rows, grid.slotLength)
     End Sub
 
     <Fact>

@@ -204,6 +204,15 @@ Public Class VehicleModeTests
         Dim grip = Function(sa As Double, c As Double) Math.Abs(common.GetTire(0).Lateral(250, sa, st.slipRatio(0) / 20, 2 - c, st.speed, 10, common.GlobalMu(0), True))
         Dim peak As Double = Enumerable.Range(0, lf.camberAngLength).Max(Function(k) grip(band0.x(0), lf.camberOffset + k * lf.camberAngInterval))
         Assert.InRange(peak - grip(band0.x(0), band0.y(0)), 0, 20)
+        ' Band n, as its legend says, holds the points 20n to 20n + 20 below the peak at their slip angle.
+        Dim band As QUASATOR_ContourLine = Enumerable.Range(0, lf.LineCount).Select(Function(i) DirectCast(lf.Line(i), QUASATOR_ContourLine)).
+            First(Function(l) Array.IndexOf(QUASATOR_ContourGraph.colors, l.colorAbove) > 0)
+        Dim n As Integer = Array.IndexOf(QUASATOR_ContourGraph.colors, band.colorAbove)
+        For i As Integer = 0 To band.x.Length - 1
+            Dim sa As Double = band.x(i)
+            Dim top As Double = Enumerable.Range(0, lf.camberAngLength).Max(Function(k) grip(sa, lf.camberOffset + k * lf.camberAngInterval))
+            Assert.InRange(top - grip(sa, band.y(i)), 20 * n, 20 * n + 20)
+        Next
     End Sub
 
     <Fact>
@@ -278,6 +287,7 @@ Public Class VehicleModeTests
     Public Sub StateSetIsWrittenAndReadBackWithSuffix()
         Dim panel As VehicleStatesPanel = vm.Controls.OfType(Of VehicleModeSidebar)().First().Controls.OfType(Of VehicleStatesPanel)().First()
         Dim file As String = Path.GetTempFileName()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Try
             panel.SaveVehicleStatesFile(file)
             isSuffixUsed = True
@@ -295,7 +305,15 @@ Public Class VehicleModeTests
             Assert.Equal(orig.speed, back.speed)
             Assert.Equal(orig.lateralAcceleration, back.lateralAcceleration)
             Assert.Equal(2, getSuffixPosition)
+            ' A comma-decimal culture writes and reads the same fractions.
+            orig.load(1) = 220.5
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            panel.SaveVehicleStatesFile(file)
+            back = DirectCast(VehicleStatesPanel.ParseVehicleStatesFile(file)(1), StateVariables_Double)
+            Assert.Equal(220.5, back.load(1))
+            Assert.Equal(2.5, back.slipAngle(1))
         Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
             isSuffixUsed = False
             getSuffixPosition = 0
             IO.File.Delete(file)
@@ -318,6 +336,26 @@ Public Class VehicleModeTests
             Assert.Null(dialog.GetCompTires(0).tObj)
             Assert.Same(all(1), dialog.GetCompTires(2).tObj)
             Assert.Equal(1, dialog.GetCompTires(2).presId)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManageTiresAcceptWritesTheEditedMu()
+        Dim tire As TA_Tire = Constructions()(0).Items(0)
+        Dim old As Double = tire.Global_Mu
+        Using dialog As New VehicleModeManagement(app.Main.tireDB)
+            Dim main(3) As TireDataInfo
+            main(0).tObj = Constructions()(0)
+            ' Filled as btn_Manage_Tires_Click fills it: the main tires, then the comparison tires.
+            dialog.SetTires(main)
+            dialog.SetCompTires(New TireDataInfo(3) {})
+            Try
+                dialog.Controls.OfType(Of TireRow)().First(Function(r) r.Number = 0).txt_Mu.Text = "0.6"
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dialog.btn_Accept, {EventArgs.Empty})
+                Assert.Equal(0.6, tire.Global_Mu)
+            Finally
+                tire.Global_Mu = old
+            End Try
         End Using
     End Sub
 
