@@ -33,7 +33,7 @@ Public Class PressureBuildLine
     End Sub
 
     Public Overrides Function GetXPoints() As Double()
-        If (PBA_GraphType = 2) Then
+        If (PBA_GraphType = PressureBuildAnalysis.GraphTypes.PressureGraph) Then
             Dim xdata() As Double
             If (PBA_LineType < 0) Then
                 Dim nLaps As Integer = PBA.NumLaps()
@@ -59,12 +59,12 @@ Public Class PressureBuildLine
     Public Overrides Function CalculateYPoints(xdata() As Double) As Double()
         ' Types 0, 1 and 3 fill indices 0 to 9, so they rely on GetXPoints giving ten points.
         Dim yData(UBound(xdata)) As Double
-        If (PBA_GraphType = 0) Then
+        If (PBA_GraphType = PressureBuildAnalysis.GraphTypes.LatUsage_Lap) Then
             For i As Integer = 0 To 9
                 yData(i) = PBA.currUsage(iTire)(i)
             Next
             Return yData
-        ElseIf (PBA_GraphType = 1) Then
+        ElseIf (PBA_GraphType = PressureBuildAnalysis.GraphTypes.LatPressure_Lap) Then
             ' Each point is cumulative and already includes its own increment. For example, a
             ' start of 30 with increments 0.5 and 0.3 gives 30.5, then 30.8.
             Dim curr As Double = PBA.initPress(iTire)
@@ -73,7 +73,7 @@ Public Class PressureBuildLine
                 yData(i) = curr
             Next
             Return yData
-        ElseIf (PBA_GraphType = 2) Then
+        ElseIf (PBA_GraphType = PressureBuildAnalysis.GraphTypes.PressureGraph) Then
             If (PBA_LineType < 0) Then
                 For i As Integer = 0 To UBound(xdata)
                     yData(i) = PBA.PB_Data(iTire, i)
@@ -85,7 +85,7 @@ Public Class PressureBuildLine
                 yData = PBA.FittedArray(nTire, xdata)
             End If
         End If
-        If (PBA_GraphType = 3) Then
+        If (PBA_GraphType = PressureBuildAnalysis.GraphTypes.DeltaLatUsageVsLap) Then
             For i As Integer = 0 To 9
                 ' The entries are stored four wheels per interval at tire + 4*i. For example, tire
                 ' 2 at interval 3 reads index 14.
@@ -128,23 +128,23 @@ Public Class PressureBuildLine
             key &= Me.parentGraph.X_Multiplier & ","
             key &= Me.parentGraph.Y_Multiplier & ","
             Dim iTire As Integer = tireIndex Mod 4
-            Dim toj As TireObject = Me.parentGraph.CommonDataObject.GetTireObject(iTire Mod 4)
-            If Not (toj Is Nothing) Then
-                key &= toj.DNumberString & ","
-                key &= (CType(parentGraph.CommonDataObject.GetTire(iTire), QUASATOR_Tire).Inflation) & ","
+            Dim tireObj As TireObject = Me.parentGraph.CommonDataObject.GetTireObject(iTire Mod 4)
+            If Not (tireObj Is Nothing) Then
+                key &= tireObj.DNumberString & ","
+                key &= (parentGraph.CommonDataObject.GetTire(iTire).Inflation) & ","
                 key &= parentGraph.CommonDataObject.GlobalMu(iTire) & ","
-                key &= toj.YearValue
+                key &= tireObj.YearValue
                 key &= parentGraph.CommonDataObject(iTire) & "," & Parent.CommonDataObject.universalMu
             End If
         End If
         If Not (markers Is Nothing) Then
-            For Each thing As LineMarkerPoint In markers
-                key &= thing.Value(Me) & ","
+            For Each marker As LineMarkerPoint In markers
+                key &= marker.Value(Me) & ","
             Next
         End If
-        Dim voo As StateVariables_Double = StateVariables
+        Dim state As StateVariables_Double = StateVariables
         ' Without state variables, the key leaves out the domain and state values.
-        If (voo Is Nothing) Then
+        If (state Is Nothing) Then
             Return key.GetHashCode
         End If
         If Not (Me.parentGraph Is Nothing) Then
@@ -152,13 +152,13 @@ Public Class PressureBuildLine
             key &= rng.Min & "," & rng.Max & "," & rng.Delta & ","
             ' The bit flags select key parts: 1 load, 2 camber, 4 slip angle, 8 slip ratio, 16
             ' deltaFz, 32 speed.
-            Dim svr As Integer = parentGraph.GetStateVariablesRequired(False)
-            If ((svr And 2) <> 0) Then key &= voo.camber(Me.camberIndex) & ","
-            If ((svr And 1) <> 0) Then key &= voo.load(Me.loadIndex) & ","
-            If ((svr And 4) <> 0) Then key &= voo.slipAngle(slipAngleIndex) & ","
-            If ((svr And 8) <> 0) Then key &= voo.slipRatio(slipRatioIndex) & ","
-            If ((svr And 32) <> 0) Then key &= voo.speed & ","
-            If ((svr And 16) <> 0) Then key &= parentGraph.deltaFz.GetHashCode & ","
+            Dim required As Integer = parentGraph.GetStateVariablesRequired(False)
+            If ((required And QUASATOR_StateVarFlag.Need_Camber) <> 0) Then key &= state.camber(Me.camberIndex) & ","
+            If ((required And QUASATOR_StateVarFlag.Need_Fz) <> 0) Then key &= state.load(Me.loadIndex) & ","
+            If ((required And QUASATOR_StateVarFlag.Need_SlipAngle) <> 0) Then key &= state.slipAngle(slipAngleIndex) & ","
+            If ((required And QUASATOR_StateVarFlag.Need_SlipRatio) <> 0) Then key &= state.slipRatio(slipRatioIndex) & ","
+            If ((required And QUASATOR_StateVarFlag.Need_Speed) <> 0) Then key &= state.speed & ","
+            If ((required And QUASATOR_StateVarFlag.Need_Delta_Fz) <> 0) Then key &= parentGraph.deltaFz.GetHashCode & ","
             key &= parentGraph.combined
         End If
         Return key.GetHashCode

@@ -281,10 +281,10 @@ Public Class TireModeForm
         sfd.Filter = "QUASATOR TireAnalyzer (*.tpl)|*.tpl"
         sfd.RestoreDirectory = True
 
-        Dim patch As String = My.Settings.Template_Path
-        If "" = patch Then patch = Util.ApplicationData_Dir() & "\Templates" Else patch = Path.GetDirectoryName(patch)
-        If System.IO.Directory.Exists(patch) Then
-            sfd.InitialDirectory = patch
+        Dim templateDir As String = My.Settings.Template_Path
+        If "" = templateDir Then templateDir = Util.ApplicationData_Dir() & "\Templates" Else templateDir = Path.GetDirectoryName(templateDir)
+        If System.IO.Directory.Exists(templateDir) Then
+            sfd.InitialDirectory = templateDir
         End If
         ' Prefills the name of the last template saved or loaded.
         sfd.FileName = System.IO.Path.GetFileName(My.Settings.Template_Path)

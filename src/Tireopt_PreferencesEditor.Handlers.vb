@@ -257,24 +257,24 @@ Partial Public Class Tireopt_PreferencesEditor
     End If
   End Sub
   Private Sub btn_RestoreDefaults_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_RestoreDefaults.Click
-    Dim energyFileName As String = Singletons.DefaultSettingsFile
-    If IO.File.Exists(energyFileName) Then
+    Dim defaultSettingsFile As String = Singletons.DefaultSettingsFile
+    If IO.File.Exists(defaultSettingsFile) Then
       Try
-        Dim file As IO.BinaryReader = New IO.BinaryReader(New IO.FileStream(energyFileName, IO.FileMode.Open))
+        Dim file As IO.BinaryReader = New IO.BinaryReader(New IO.FileStream(defaultSettingsFile, IO.FileMode.Open))
         Try
           _prefs.ReadPreferences(file)
         Finally
           file.Close()
         End Try
-        Compact_Filename_to_Label(lbl_Preference_FN, energyFileName)
+        Compact_Filename_to_Label(lbl_Preference_FN, defaultSettingsFile)
         UpdateGUIFromData()
       Catch ex As Exception
-        Dim ErrMsg As String = "Error reading QUASATOR TireAnalyzer Settings file:" & vbCrLf & energyFileName
+        Dim ErrMsg As String = "Error reading QUASATOR TireAnalyzer Settings file:" & vbCrLf & defaultSettingsFile
         Util.ShowError(ErrMsg, ex)
       End Try
     Else
       ' When the default file is missing, _prefs is left untouched.
-      MessageBox.Show(Singletons.TopMostWindow, "Could not load default settings file:" & vbCrLf & energyFileName)
+      MessageBox.Show(Singletons.TopMostWindow, "Could not load default settings file:" & vbCrLf & defaultSettingsFile)
     End If
   End Sub
   ''' <summary>

@@ -56,12 +56,12 @@ Public Class ToeCSSlopeLine
     End Function
 
     ''' <summary>
-    ''' Steps the slip angle diff by 0.0001 until the summed lateral force, held in sa, is within
+    ''' Steps the slip angle diff by 0.0001 until the summed lateral force, held in lateralForce, is within
     ''' 0.1 of pounds. The search stops once diff goes past 4. The toe settings add fixed offsets to
     ''' diff.
     ''' </summary>
-    Sub test(pounds As Double, toe As Integer)
-        Dim sa As Double = 1
+    Sub FindSlipAngleForForce(pounds As Double, toe As Integer)
+        Dim lateralForce As Double = 1
         Dim diff As Double = 0
 
         Dim backLoad As Double = sourceGraph.CommonDataObject.GetCurrentState().load(CommonData._Rear)
@@ -82,8 +82,8 @@ Public Class ToeCSSlopeLine
         Dim frontMu As Double = sourceGraph.CommonDataObject.GlobalMu(CommonData._Front)
         Dim frontFunc As TA_Tire.TireCalculation = backTire.GetTireCalculationFunction(QUASATOR_YAxisType.Lateral)
 
-        Do Until Math.Abs(pounds - sa) <= 0.1
-            If pounds - sa < 0 Then
+        Do Until Math.Abs(pounds - lateralForce) <= 0.1
+            If pounds - lateralForce < 0 Then
                 diff = diff - 0.0001
             Else
                 diff = diff + 0.0001
@@ -94,24 +94,24 @@ Public Class ToeCSSlopeLine
 
             Select Case toe
                 Case 1
-                    sa = (backFunc(frontLoad, diff, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                    lateralForce = (backFunc(frontLoad, diff, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                     Exit Select
                 Case 2
-                    sa = (backFunc(frontLoad, diff + 0.264, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                    lateralForce = (backFunc(frontLoad, diff + 0.264, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                     Exit Select
                 Case 3
-                    sa = (backFunc(frontLoad, diff + 0.561, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                    lateralForce = (backFunc(frontLoad, diff + 0.561, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                     Exit Select
                 Case 4
-                    sa = (backFunc(frontLoad, diff - 0.264, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                    lateralForce = (backFunc(frontLoad, diff - 0.264, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                     Exit Select
                 Case 5
-                    sa = (backFunc(frontLoad, diff - 0.561, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                    lateralForce = (backFunc(frontLoad, diff - 0.561, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                     Exit Select
                 Case Else
                     Exit Do
             End Select
-            Util.Is_Infin_NaN(sa, Nothing, 0)
+            Util.Is_Infin_NaN(lateralForce, Nothing, 0)
         Loop
 
         Dim csLower As Double
@@ -146,7 +146,7 @@ Public Class ToeCSSlopeLine
         ' (960-900)/0.2 = 300.
         Dim slope As Double = (csHigher - csLower) / 0.2
 
-        MsgBox("Toe - " + toe.ToString() + " answer - " + sa.ToString() + " sa - " + diff.ToString() + " slope - " + slope.ToString())
+        MsgBox("Toe - " + toe.ToString() + " answer - " + lateralForce.ToString() + " sa - " + diff.ToString() + " slope - " + slope.ToString())
     End Sub
 
     ''' <summary>

@@ -25,11 +25,11 @@ Public Partial Class VehicleStateEditor
 
         ' Only text boxes placed directly inside a Panel get handlers. A box placed anywhere else
         ' will never write back to the state.
-        For Each foo As Control In Me.Controls
-            If TypeOf (foo) Is Panel Then
-                For Each bar As Control In foo.Controls
-                    If bar.GetType Is GetType(QUASATOR_FilteredTextBox) Then
-                        With CType(bar, QUASATOR_FilteredTextBox)
+        For Each ctl As Control In Me.Controls
+            If TypeOf (ctl) Is Panel Then
+                For Each child As Control In ctl.Controls
+                    If child.GetType Is GetType(QUASATOR_FilteredTextBox) Then
+                        With CType(child, QUASATOR_FilteredTextBox)
                             AddHandler .TextChanged, AddressOf Me.GeneralizedValueChanged
                             AddHandler .KeyUp, AddressOf TextBox_KeyUp
                         End With
@@ -288,11 +288,11 @@ Public Partial Class VehicleStateEditor
             LocationBox.SelectedIndex = found
         End If
 
-        For Each foo As Control In Me.Controls
-            If TypeOf (foo) Is Panel Then
-                For Each bar As Control In foo.Controls
-                    If bar.GetType Is GetType(QUASATOR_FilteredTextBox) Then
-                        With CType(bar, QUASATOR_FilteredTextBox)
+        For Each ctl As Control In Me.Controls
+            If TypeOf (ctl) Is Panel Then
+                For Each child As Control In ctl.Controls
+                    If child.GetType Is GetType(QUASATOR_FilteredTextBox) Then
+                        With CType(child, QUASATOR_FilteredTextBox)
 
                             tag = CStr(.Tag)
                             If String.IsNullOrEmpty(tag) OrElse Len(tag) <= 0 Then Continue For

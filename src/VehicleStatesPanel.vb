@@ -686,36 +686,36 @@ Public Class VehicleStatesPanel
             IO.File.Delete(filepath)
         End If
 
-        Dim hwndSpeedometer As Integer
+        Dim fileNum As Integer
 
         ' FreeFile returns an unused file number for FileOpen, PrintLine and FileClose.
-        hwndSpeedometer = FreeFile()
+        fileNum = FreeFile()
         'data
-        FileOpen(hwndSpeedometer, filepath, OpenMode.Output)
-        PrintLine(hwndSpeedometer, "Experiment Name:," & experimentName)
+        FileOpen(fileNum, filepath, OpenMode.Output)
+        PrintLine(fileNum, "Experiment Name:," & experimentName)
         'PRINT HEADER
-        PrintLine(hwndSpeedometer, "V Factors:")
-        PrintLine(hwndSpeedometer, "Tire States:")
+        PrintLine(fileNum, "V Factors:")
+        PrintLine(fileNum, "Tire States:")
         For i As Integer = 0 To common.StateCount - 1
 
             Dim state As StateVariables_Double = common.GetState(i)
             Dim inv As IFormatProvider = Globalization.CultureInfo.InvariantCulture
 
             ' The reader takes the state name from between the brackets.
-            PrintLine(hwndSpeedometer, "[" & state.turnLocationName & "],Vertical Load,Slip Angle,Camber,Slip Ratio")
+            PrintLine(fileNum, "[" & state.turnLocationName & "],Vertical Load,Slip Angle,Camber,Slip Ratio")
             ' Left camber is written negated. This mirrors the sign flip the reader applies to
             ' corners 0 and 2.
-            PrintLine(hwndSpeedometer, "Left Front, " & state.load(0).ToString(inv) & ", " & state.slipAngle(0).ToString(inv) & ", " & (-state.camber(0)).ToString(inv) & ", " & state.slipRatio(0).ToString(inv))
-            PrintLine(hwndSpeedometer, "Right Front, " & state.load(1).ToString(inv) & ", " & state.slipAngle(1).ToString(inv) & ", " & state.camber(1).ToString(inv) & ", " & state.slipRatio(1).ToString(inv))
-            PrintLine(hwndSpeedometer, "Left Rear, " & state.load(2).ToString(inv) & ", " & state.slipAngle(2).ToString(inv) & ", " & (-state.camber(2)).ToString(inv) & ", " & state.slipRatio(2).ToString(inv))
-            PrintLine(hwndSpeedometer, "Right Rear, " & state.load(3).ToString(inv) & ", " & state.slipAngle(3).ToString(inv) & ", " & state.camber(3).ToString(inv) & ", " & state.slipRatio(3).ToString(inv))
-            PrintLine(hwndSpeedometer, "CG STATE, AX, AY, AZ, SPEED, ")
+            PrintLine(fileNum, "Left Front, " & state.load(0).ToString(inv) & ", " & state.slipAngle(0).ToString(inv) & ", " & (-state.camber(0)).ToString(inv) & ", " & state.slipRatio(0).ToString(inv))
+            PrintLine(fileNum, "Right Front, " & state.load(1).ToString(inv) & ", " & state.slipAngle(1).ToString(inv) & ", " & state.camber(1).ToString(inv) & ", " & state.slipRatio(1).ToString(inv))
+            PrintLine(fileNum, "Left Rear, " & state.load(2).ToString(inv) & ", " & state.slipAngle(2).ToString(inv) & ", " & (-state.camber(2)).ToString(inv) & ", " & state.slipRatio(2).ToString(inv))
+            PrintLine(fileNum, "Right Rear, " & state.load(3).ToString(inv) & ", " & state.slipAngle(3).ToString(inv) & ", " & state.camber(3).ToString(inv) & ", " & state.slipRatio(3).ToString(inv))
+            PrintLine(fileNum, "CG STATE, AX, AY, AZ, SPEED, ")
             ' The AZ column is left empty so speed stays token 4, as the reader expects.
-            PrintLine(hwndSpeedometer, " , " & state.longitudinalAcceleration.ToString(inv) & ", " & state.lateralAcceleration.ToString(inv) & ", , " & state.speed.ToString(inv))
+            PrintLine(fileNum, " , " & state.longitudinalAcceleration.ToString(inv) & ", " & state.lateralAcceleration.ToString(inv) & ", , " & state.speed.ToString(inv))
 
         Next
 
-        FileClose(hwndSpeedometer)
+        FileClose(fileNum)
     End Sub
     Private Sub showButtons()
         Dim len As Double = 0

@@ -726,7 +726,7 @@ Public Class Plot_XY
                     Dim currentPoint As New Point(0, 0)
                     Dim j As Integer = 0
                     Dim stopLoop As Boolean = False
-                    Dim goinghINdividually As Boolean = True
+                    Dim searchingColumn As Boolean = True
                     If (threadOneContinue) Then
                         currentColor = graph.allResults(0, 0)
                         Dim selectBeginningCam As Integer = -1
@@ -752,19 +752,19 @@ Public Class Plot_XY
                                     'IF WE'VE STARTED THE CGDHUS IS HWEN EVERYTHING IS STARTED
                                     If stopWhile Then
                                         'IF THE FIRST HOLDER SIDES SECOND CAMBER ARE DIFFERENT
-                                        If goinghINdividually Then
+                                        If searchingColumn Then
                                             If currentColor.ToArgb <> graph.allResults(outerVal, innerVal).ToArgb Then
                                                 If ptFirst.Length > 2 Then
                                                     If currentColor.ToArgb <> graph.allResults(currentPoint.X, innerVal).ToArgb Then
                                                         ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                                         ReDim Preserve ptFirst(ptFirst.Length)
-                                                        goinghINdividually = False
+                                                        searchingColumn = False
                                                         Exit For
                                                     End If
                                                 Else
                                                     ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                                     ReDim Preserve ptFirst(ptFirst.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                     Exit For
                                                 End If
                                                 If (innerVal = 0) And (firstP1 = -1) Then
@@ -772,10 +772,10 @@ Public Class Plot_XY
                                                 End If
                                             End If
                                         End If
-                                        If goinghINdividually And innerVal = (graph.camberAngLength - 1) Then
+                                        If searchingColumn And innerVal = (graph.camberAngLength - 1) Then
                                             ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                             ReDim Preserve ptFirst(ptFirst.Length)
-                                            goinghINdividually = False
+                                            searchingColumn = False
                                             Exit For
 
                                         End If
@@ -784,7 +784,7 @@ Public Class Plot_XY
                                     Util.ShowError("Plot_XY.DrawGraphDirect_1", ex)
                                 End Try
                             Next
-                            goinghINdividually = True
+                            searchingColumn = True
                         Next
                         If (firstP1 = -1) Then
                             threadOneContinue = False
@@ -822,32 +822,32 @@ Public Class Plot_XY
                                 End If
                                 selectBeginningCam = ptFirst(camBeginning).Y + 1
                             End If
-                            For gunganFan As Integer = selectBeginningCam To graph.camberAngLength - 1
-                                currentPoint = New Point(selectBeginningSlip, gunganFan)
+                            For camberIdx As Integer = selectBeginningCam To graph.camberAngLength - 1
+                                currentPoint = New Point(selectBeginningSlip, camberIdx)
                                 If currentPoint.X < graph.slipAngLength - 1 Then
-                                    If goinghINdividually Then
-                                        If currentColor.ToArgb <> graph.allResults(currentPoint.X, gunganFan).ToArgb Then
+                                    If searchingColumn Then
+                                        If currentColor.ToArgb <> graph.allResults(currentPoint.X, camberIdx).ToArgb Then
                                             If ptSecond.Length > 2 Then
-                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
 
-                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                     Exit For
                                                 End If
                                             Else
-                                                ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                 ReDim Preserve ptSecond(ptSecond.Length)
-                                                goinghINdividually = False
+                                                searchingColumn = False
                                                 Exit For
                                             End If
                                         End If
-                                        If goinghINdividually And gunganFan = graph.camberAngLength - 1 Then
-                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X, gunganFan).ToArgb Then
-                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
-                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                        If searchingColumn And camberIdx = graph.camberAngLength - 1 Then
+                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X, camberIdx).ToArgb Then
+                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                     Exit For
                                                 End If
                                             Else
@@ -856,12 +856,12 @@ Public Class Plot_XY
 
 
                                                         If currentPoint.X <> 0 Then
-                                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X - 1, gunganFan).ToArgb Then
+                                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X - 1, camberIdx).ToArgb Then
                                                                 If ptSecond.Length > 2 Then
-                                                                    If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
-                                                                        ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                                    If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                                        ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                                         ReDim Preserve ptSecond(ptSecond.Length)
-                                                                        goinghINdividually = False
+                                                                        searchingColumn = False
                                                                         Exit For
                                                                     End If
 
@@ -869,10 +869,10 @@ Public Class Plot_XY
                                                             End If
                                                         Else
                                                             If ptSecond.Length = 2 Then
-                                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(0).X, ptSecond(0).Y) < 5 Then
-                                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(0).X, ptSecond(0).Y) < 5 Then
+                                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                                    goinghINdividually = False
+                                                                    searchingColumn = False
                                                                     Exit For
                                                                 End If
                                                             End If
@@ -886,7 +886,7 @@ Public Class Plot_XY
                                     End If
                                 End If
                             Next
-                            goinghINdividually = True
+                            searchingColumn = True
                         Next
                         ReDim ptTempHolder(0)
                         ptTempHolder = ptFirst.Clone
@@ -1246,7 +1246,7 @@ Public Class Plot_XY
                     Dim currentPoint As New Point(0, 0)
                     Dim j As Integer = 0
                     Dim stopLoop As Boolean = False
-                    Dim goinghINdividually As Boolean = True
+                    Dim searchingColumn As Boolean = True
                     If (threadOneContinue) Then
                         currentColor = graph.allResults(0, 0)
                         Dim selectBeginningCam As Integer = -1
@@ -1272,19 +1272,19 @@ Public Class Plot_XY
                                     'IF WE'VE STARTED THE CGDHUS IS HWEN EVERYTHING IS STARTED
                                     If stopWhile Then
                                         'IF THE FIRST HOLDER SIDES SECOND CAMBER ARE DIFFERENT
-                                        If goinghINdividually Then
+                                        If searchingColumn Then
                                             If currentColor.ToArgb <> graph.allResults(outerVal, innerVal).ToArgb Then
                                                 If ptFirst.Length > 2 Then
                                                     If currentColor.ToArgb <> graph.allResults(currentPoint.X, innerVal).ToArgb Then
                                                         ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                                         ReDim Preserve ptFirst(ptFirst.Length)
-                                                        goinghINdividually = False
+                                                        searchingColumn = False
                                                         Exit For
                                                     End If
                                                 Else
                                                     ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                                     ReDim Preserve ptFirst(ptFirst.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                     Exit For
                                                 End If
                                                 If (innerVal = 0) And (firstP1 = -1) Then
@@ -1292,10 +1292,10 @@ Public Class Plot_XY
                                                 End If
                                             End If
                                         End If
-                                        If goinghINdividually And innerVal = (graph.camberAngLength - 1) Then
+                                        If searchingColumn And innerVal = (graph.camberAngLength - 1) Then
                                             ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                             ReDim Preserve ptFirst(ptFirst.Length)
-                                            goinghINdividually = False
+                                            searchingColumn = False
                                             Exit For
 
                                         End If
@@ -1304,7 +1304,7 @@ Public Class Plot_XY
                                     Util.ShowError("Plot_XY.contourGraphThread3_1", ex)
                                 End Try
                             Next
-                            goinghINdividually = True
+                            searchingColumn = True
                         Next
                         If (firstP1 = -1) Then
                             threadOneContinue = False
@@ -1342,32 +1342,32 @@ Public Class Plot_XY
                                 End If
                                 selectBeginningCam = ptFirst(camBeginning).Y + 1
                             End If
-                            For gunganFan As Integer = selectBeginningCam To graph.camberAngLength - 1
-                                currentPoint = New Point(selectBeginningSlip, gunganFan)
+                            For camberIdx As Integer = selectBeginningCam To graph.camberAngLength - 1
+                                currentPoint = New Point(selectBeginningSlip, camberIdx)
                                 If currentPoint.X < graph.slipAngLength - 1 Then
-                                    If goinghINdividually Then
-                                        If currentColor.ToArgb <> graph.allResults(currentPoint.X, gunganFan).ToArgb Then
+                                    If searchingColumn Then
+                                        If currentColor.ToArgb <> graph.allResults(currentPoint.X, camberIdx).ToArgb Then
                                             If ptSecond.Length > 2 Then
-                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
 
-                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                     Exit For
                                                 End If
                                             Else
-                                                ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                 ReDim Preserve ptSecond(ptSecond.Length)
-                                                goinghINdividually = False
+                                                searchingColumn = False
                                                 Exit For
                                             End If
                                         End If
-                                        If goinghINdividually And gunganFan = graph.camberAngLength - 1 Then
-                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X, gunganFan).ToArgb Then
-                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
-                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                        If searchingColumn And camberIdx = graph.camberAngLength - 1 Then
+                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X, camberIdx).ToArgb Then
+                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                     Exit For
                                                 End If
                                             Else
@@ -1376,12 +1376,12 @@ Public Class Plot_XY
 
 
                                                         If currentPoint.X <> 0 Then
-                                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X - 1, gunganFan).ToArgb Then
+                                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X - 1, camberIdx).ToArgb Then
                                                                 If ptSecond.Length > 2 Then
-                                                                    If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
-                                                                        ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                                    If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                                        ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                                         ReDim Preserve ptSecond(ptSecond.Length)
-                                                                        goinghINdividually = False
+                                                                        searchingColumn = False
                                                                         Exit For
                                                                     End If
 
@@ -1389,10 +1389,10 @@ Public Class Plot_XY
                                                             End If
                                                         Else
                                                             If ptSecond.Length = 2 Then
-                                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(0).X, ptSecond(0).Y) < 5 Then
-                                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(0).X, ptSecond(0).Y) < 5 Then
+                                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                                    goinghINdividually = False
+                                                                    searchingColumn = False
                                                                     Exit For
                                                                 End If
                                                             End If
@@ -1406,7 +1406,7 @@ Public Class Plot_XY
                                     End If
                                 End If
                             Next
-                            goinghINdividually = True
+                            searchingColumn = True
                         Next
                         ReDim ptTempHolder(0)
                         ptTempHolder = ptFirst.Clone
@@ -1704,7 +1704,7 @@ Public Class Plot_XY
                     Dim currentPoint As New Point(0, 0)
                     Dim j As Integer = 0
                     Dim stopLoop As Boolean = False
-                    Dim goinghINdividually As Boolean = True
+                    Dim searchingColumn As Boolean = True
                     If (threadOneContinue) Then
                         currentColor = graph.allResults(0, 0)
                         Dim selectBeginningCam As Integer = -1
@@ -1730,19 +1730,19 @@ Public Class Plot_XY
                                     'IF WE'VE STARTED THE CGDHUS IS HWEN EVERYTHING IS STARTED
                                     If stopWhile Then
                                         'IF THE FIRST HOLDER SIDES SECOND CAMBER ARE DIFFERENT
-                                        If goinghINdividually Then
+                                        If searchingColumn Then
                                             If currentColor.ToArgb <> graph.allResults(outerVal, innerVal).ToArgb Then
                                                 If ptFirst.Length > 2 Then
                                                     If currentColor.ToArgb <> graph.allResults(currentPoint.X, innerVal).ToArgb Then
                                                         ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                                         ReDim Preserve ptFirst(ptFirst.Length)
-                                                        goinghINdividually = False
+                                                        searchingColumn = False
                                                         Exit For
                                                     End If
                                                 Else
                                                     ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                                     ReDim Preserve ptFirst(ptFirst.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                     Exit For
                                                 End If
                                                 If (innerVal = 0) And (firstP1 = -1) Then
@@ -1750,10 +1750,10 @@ Public Class Plot_XY
                                                 End If
                                             End If
                                         End If
-                                        If goinghINdividually And innerVal = (graph.camberAngLength - 1) Then
+                                        If searchingColumn And innerVal = (graph.camberAngLength - 1) Then
                                             ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                             ReDim Preserve ptFirst(ptFirst.Length)
-                                            goinghINdividually = False
+                                            searchingColumn = False
                                             Exit For
 
                                         End If
@@ -1762,7 +1762,7 @@ Public Class Plot_XY
                                     Util.ShowError("Plot_XY.contourGraphThread2_1", ex)
                                 End Try
                             Next
-                            goinghINdividually = True
+                            searchingColumn = True
                         Next
                         If (firstP1 = -1) Then
                             threadOneContinue = False
@@ -1800,32 +1800,32 @@ Public Class Plot_XY
                                 End If
                                 selectBeginningCam = ptFirst(camBeginning).Y + 1
                             End If
-                            For gunganFan As Integer = selectBeginningCam To graph.camberAngLength - 1
-                                currentPoint = New Point(selectBeginningSlip, gunganFan)
+                            For camberIdx As Integer = selectBeginningCam To graph.camberAngLength - 1
+                                currentPoint = New Point(selectBeginningSlip, camberIdx)
                                 If currentPoint.X < graph.slipAngLength - 1 Then
-                                    If goinghINdividually Then
-                                        If currentColor.ToArgb <> graph.allResults(currentPoint.X, gunganFan).ToArgb Then
+                                    If searchingColumn Then
+                                        If currentColor.ToArgb <> graph.allResults(currentPoint.X, camberIdx).ToArgb Then
                                             If ptSecond.Length > 2 Then
-                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
 
-                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                     Exit For
                                                 End If
                                             Else
-                                                ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                 ReDim Preserve ptSecond(ptSecond.Length)
-                                                goinghINdividually = False
+                                                searchingColumn = False
                                                 Exit For
                                             End If
                                         End If
-                                        If goinghINdividually And gunganFan = graph.camberAngLength - 1 Then
-                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X, gunganFan).ToArgb Then
-                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
-                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                        If searchingColumn And camberIdx = graph.camberAngLength - 1 Then
+                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X, camberIdx).ToArgb Then
+                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                     Exit For
                                                 End If
                                             Else
@@ -1834,12 +1834,12 @@ Public Class Plot_XY
 
 
                                                         If currentPoint.X <> 0 Then
-                                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X - 1, gunganFan).ToArgb Then
+                                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X - 1, camberIdx).ToArgb Then
                                                                 If ptSecond.Length > 2 Then
-                                                                    If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
-                                                                        ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                                    If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                                        ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                                         ReDim Preserve ptSecond(ptSecond.Length)
-                                                                        goinghINdividually = False
+                                                                        searchingColumn = False
                                                                         Exit For
                                                                     End If
 
@@ -1847,10 +1847,10 @@ Public Class Plot_XY
                                                             End If
                                                         Else
                                                             If ptSecond.Length = 2 Then
-                                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(0).X, ptSecond(0).Y) < 5 Then
-                                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(0).X, ptSecond(0).Y) < 5 Then
+                                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                                    goinghINdividually = False
+                                                                    searchingColumn = False
                                                                     Exit For
                                                                 End If
                                                             End If
@@ -1864,7 +1864,7 @@ Public Class Plot_XY
                                     End If
                                 End If
                             Next
-                            goinghINdividually = True
+                            searchingColumn = True
                         Next
                         ReDim ptTempHolder(0)
                         ptTempHolder = ptFirst.Clone
@@ -2170,7 +2170,7 @@ Public Class Plot_XY
                     Dim currentPoint As New Point(0, 0)
                     Dim j As Integer = 0
                     Dim stopLoop As Boolean = False
-                    Dim goinghINdividually As Boolean = True
+                    Dim searchingColumn As Boolean = True
                     If (threadOneContinue) Then
                         currentColor = graph.allResults(0, 0)
                         Dim selectBeginningCam As Integer = -1
@@ -2196,19 +2196,19 @@ Public Class Plot_XY
                                     'IF WE'VE STARTED THE CGDHUS IS HWEN EVERYTHING IS STARTED
                                     If stopWhile Then
                                         'IF THE FIRST HOLDER SIDES SECOND CAMBER ARE DIFFERENT
-                                        If goinghINdividually Then
+                                        If searchingColumn Then
                                             If currentColor.ToArgb <> graph.allResults(outerVal, innerVal).ToArgb Then
                                                 If ptFirst.Length > 2 Then
                                                     If currentColor.ToArgb <> graph.allResults(currentPoint.X, innerVal).ToArgb Then
                                                         ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                                         ReDim Preserve ptFirst(ptFirst.Length)
-                                                        goinghINdividually = False
+                                                        searchingColumn = False
                                                         Exit For
                                                     End If
                                                 Else
                                                     ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                                     ReDim Preserve ptFirst(ptFirst.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                     Exit For
                                                 End If
                                                 If (innerVal = 0) And (firstP1 = -1) Then
@@ -2216,10 +2216,10 @@ Public Class Plot_XY
                                                 End If
                                             End If
                                         End If
-                                        If goinghINdividually And innerVal = (graph.camberAngLength - 1) Then
+                                        If searchingColumn And innerVal = (graph.camberAngLength - 1) Then
                                             ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                             ReDim Preserve ptFirst(ptFirst.Length)
-                                            goinghINdividually = False
+                                            searchingColumn = False
                                             Exit For
 
                                         End If
@@ -2228,7 +2228,7 @@ Public Class Plot_XY
                                     Util.ShowError("Plot_XY.contourGraphThread1_1", ex)
                                 End Try
                             Next
-                            goinghINdividually = True
+                            searchingColumn = True
                         Next
                         ' While firstP1 is -1, the next pass traces the following boundary.
                         If (firstP1 = -1) Then
@@ -2268,33 +2268,33 @@ Public Class Plot_XY
                                 End If
                                 selectBeginningCam = ptFirst(camBeginning).Y + 1
                             End If
-                            For gunganFan As Integer = selectBeginningCam To graph.camberAngLength - 1
-                                currentPoint = New Point(selectBeginningSlip, gunganFan)
+                            For camberIdx As Integer = selectBeginningCam To graph.camberAngLength - 1
+                                currentPoint = New Point(selectBeginningSlip, camberIdx)
                                 If currentPoint.X < graph.slipAngLength - 1 Then
-                                    If goinghINdividually Then
+                                    If searchingColumn Then
 
-                                        If currentColor.ToArgb <> graph.allResults(currentPoint.X, gunganFan).ToArgb Then
+                                        If currentColor.ToArgb <> graph.allResults(currentPoint.X, camberIdx).ToArgb Then
                                             If ptSecond.Length > 2 Then
-                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
 
-                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                     Exit For
                                                 End If
                                             Else
-                                                ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                 ReDim Preserve ptSecond(ptSecond.Length)
-                                                goinghINdividually = False
+                                                searchingColumn = False
                                                 Exit For
                                             End If
                                         End If
-                                        If goinghINdividually And gunganFan = graph.camberAngLength - 1 Then
-                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X, gunganFan).ToArgb Then
-                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
-                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                        If searchingColumn And camberIdx = graph.camberAngLength - 1 Then
+                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X, camberIdx).ToArgb Then
+                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                     Exit For
                                                 End If
                                             Else
@@ -2303,12 +2303,12 @@ Public Class Plot_XY
 
 
                                                         If currentPoint.X <> 0 Then
-                                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X - 1, gunganFan).ToArgb Then
+                                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X - 1, camberIdx).ToArgb Then
                                                                 If ptSecond.Length > 2 Then
-                                                                    If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
-                                                                        ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                                    If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                                        ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                                         ReDim Preserve ptSecond(ptSecond.Length)
-                                                                        goinghINdividually = False
+                                                                        searchingColumn = False
                                                                         Exit For
                                                                     End If
 
@@ -2316,10 +2316,10 @@ Public Class Plot_XY
                                                             End If
                                                         Else
                                                             If ptSecond.Length = 2 Then
-                                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(0).X, ptSecond(0).Y) < 5 Then
-                                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(0).X, ptSecond(0).Y) < 5 Then
+                                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                                    goinghINdividually = False
+                                                                    searchingColumn = False
                                                                     Exit For
                                                                 End If
                                                             End If
@@ -2333,7 +2333,7 @@ Public Class Plot_XY
                                     End If
                                 End If
                             Next
-                            goinghINdividually = True
+                            searchingColumn = True
                         Next
                         ' Previous boundary to ptTempHolder, new boundary to ptFirst.
                         ReDim ptTempHolder(0)
@@ -2701,12 +2701,12 @@ Public Class Plot_XY
                     Dim currentPoint As New Point(0, 0)
                     Dim j As Integer = 0
                     Dim stopLoop As Boolean = False
-                    Dim goinghINdividually As Boolean = True
+                    Dim searchingColumn As Boolean = True
                     If (threadOneContinue) Then
                         ' The first pass uses the colour of cell (0,0). In each column, after
                         ' the first cell of that colour, the first cell of another colour
                         ' becomes the column's boundary point; if no such cell is found, the
-                        ' top row is used. goinghINdividually blocks further points in the
+                        ' top row is used. searchingColumn blocks further points in the
                         ' same column.
                         currentColor = graph.allResults(0, 0)
                         Dim selectBeginningCam As Integer = -1
@@ -2732,18 +2732,18 @@ Public Class Plot_XY
                                     'IF WE'VE STARTED THE CGDHUS IS HWEN EVERYTHING IS STARTED
                                     If stopWhile Then
                                         'IF THE FIRST HOLDER SIDES SECOND CAMBER ARE DIFFERENT
-                                        If goinghINdividually Then
+                                        If searchingColumn Then
                                             If currentColor.ToArgb <> graph.allResults(outerVal, innerVal).ToArgb Then
                                                 If ptFirst.Length > 2 Then
                                                     If currentColor.ToArgb <> graph.allResults(currentPoint.X, innerVal).ToArgb Then
                                                         ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                                         ReDim Preserve ptFirst(ptFirst.Length)
-                                                        goinghINdividually = False
+                                                        searchingColumn = False
                                                     End If
                                                 Else
                                                     ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                                     ReDim Preserve ptFirst(ptFirst.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                 End If
                                                 ' firstP1 records the first column whose boundary
                                                 ' lies on camber row 0. While it stays -1, the next
@@ -2753,17 +2753,17 @@ Public Class Plot_XY
                                                 End If
                                             End If
                                         End If
-                                        If goinghINdividually And innerVal = (graph.camberAngLength - 1) Then
+                                        If searchingColumn And innerVal = (graph.camberAngLength - 1) Then
                                             ptFirst(ptFirst.Length - 1) = New Point(outerVal, innerVal)
                                             ReDim Preserve ptFirst(ptFirst.Length)
-                                            goinghINdividually = False
+                                            searchingColumn = False
                                         End If
                                     End If
                                 Catch ex As Exception
                                     Util.ShowError("Plot_XY.DrawGraphDirect_1", ex)
                                 End Try
                             Next
-                            goinghINdividually = True
+                            searchingColumn = True
                         Next
                         If (firstP1 = -1) Then
                             threadOneContinue = False
@@ -2809,36 +2809,36 @@ Public Class Plot_XY
                                 End If
                                 selectBeginningCam = ptFirst(camBeginning).Y + 1
                             End If
-                            For gunganFan As Integer = selectBeginningCam To graph.camberAngLength - 1
-                                currentPoint = New Point(selectBeginningSlip, gunganFan)
+                            For camberIdx As Integer = selectBeginningCam To graph.camberAngLength - 1
+                                currentPoint = New Point(selectBeginningSlip, camberIdx)
                                 ' The last slip column is never scanned, so boundaries stop
                                 ' one column short of the edge.
                                 If currentPoint.X < graph.slipAngLength - 1 Then
-                                    If goinghINdividually Then
-                                        If currentColor.ToArgb <> graph.allResults(currentPoint.X, gunganFan).ToArgb Then
+                                    If searchingColumn Then
+                                        If currentColor.ToArgb <> graph.allResults(currentPoint.X, camberIdx).ToArgb Then
                                             If ptSecond.Length > 2 Then
                                                 ' After the first point, a candidate is accepted
                                                 ' only within grid distance 5 of the last accepted
                                                 ' point. This stops a trace from jumping onto a
                                                 ' different boundary.
-                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
 
-                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                 End If
                                             Else
-                                                ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                 ReDim Preserve ptSecond(ptSecond.Length)
-                                                goinghINdividually = False
+                                                searchingColumn = False
                                             End If
                                         End If
-                                        If goinghINdividually And gunganFan = graph.camberAngLength - 1 Then
-                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X, gunganFan).ToArgb Then
-                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
-                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                        If searchingColumn And camberIdx = graph.camberAngLength - 1 Then
+                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X, camberIdx).ToArgb Then
+                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                    goinghINdividually = False
+                                                    searchingColumn = False
                                                 End If
                                             Else
                                                 ' At the top row with the band colour still present,
@@ -2851,22 +2851,22 @@ Public Class Plot_XY
 
 
                                                         If currentPoint.X <> 0 Then
-                                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X - 1, gunganFan).ToArgb Then
+                                                            If currentColor.ToArgb <> graph.allResults(currentPoint.X - 1, camberIdx).ToArgb Then
                                                                 If ptSecond.Length > 2 Then
-                                                                    If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
-                                                                        ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                                    If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(ptSecond.Length - 2).X, ptSecond(ptSecond.Length - 2).Y) < 5 Then
+                                                                        ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                                         ReDim Preserve ptSecond(ptSecond.Length)
-                                                                        goinghINdividually = False
+                                                                        searchingColumn = False
                                                                     End If
 
                                                                 End If
                                                             End If
                                                         Else
                                                             If ptSecond.Length = 2 Then
-                                                                If Plot_XY.distanceFormula(currentPoint.X, gunganFan, ptSecond(0).X, ptSecond(0).Y) < 5 Then
-                                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, gunganFan)
+                                                                If Plot_XY.distanceFormula(currentPoint.X, camberIdx, ptSecond(0).X, ptSecond(0).Y) < 5 Then
+                                                                    ptSecond(ptSecond.Length - 1) = New Point(currentPoint.X, camberIdx)
                                                                     ReDim Preserve ptSecond(ptSecond.Length)
-                                                                    goinghINdividually = False
+                                                                    searchingColumn = False
                                                                 End If
                                                             End If
                                                         End If
@@ -2879,7 +2879,7 @@ Public Class Plot_XY
                                     End If
                                 End If
                             Next
-                            goinghINdividually = True
+                            searchingColumn = True
                         Next
                         ' Rotation step: the previous boundary moves to ptTempHolder, the new
                         ' one becomes ptFirst, and ptSecond is emptied for the next pass.
