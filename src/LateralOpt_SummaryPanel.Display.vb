@@ -237,14 +237,14 @@ Partial Public Class LateralOpt_SummaryPanel
                     ' rounded to two decimals first and then negated, and cs.camber itself is not
                     ' changed.
                     If j = 0 And i = 2 Then
-                        Dim myVar As Double = CDbl(variableDisplay(j)(i).Text)
-                        myVar *= -1
-                        variableDisplay(j)(i).Text = myVar.ToString("0.00")
+                        Dim shownCamber As Double = CDbl(variableDisplay(j)(i).Text)
+                        shownCamber *= -1
+                        variableDisplay(j)(i).Text = shownCamber.ToString("0.00")
                     End If
                     If j = 2 And i = 2 Then
-                        Dim mmVar As Double = CDbl(variableDisplay(j)(i).Text)
-                        mmVar *= -1
-                        variableDisplay(j)(i).Text = mmVar.ToString("0.00")
+                        Dim shownCamber As Double = CDbl(variableDisplay(j)(i).Text)
+                        shownCamber *= -1
+                        variableDisplay(j)(i).Text = shownCamber.ToString("0.00")
                     End If
 
                     ' Load is shown as a whole number. The "#" format prints no digits for zero,
@@ -357,10 +357,10 @@ Partial Public Class LateralOpt_SummaryPanel
         RemoveHandler txt_rearTrack.ValueChanged, AddressOf txt_rearTrack_ValueChanged
         RemoveHandler txt_vehicleWeight.ValueChanged, AddressOf txt_vehicleWeight_ValueChanged
         RemoveHandler txt_wheelbase.ValueChanged, AddressOf txt_wheelbase_ValueChanged
-        CType(txt_agc, TextBox).Text = common.vehicleInfo.agc.ToString
-        CType(txt_rearTrack, TextBox).Text = common.vehicleInfo.rearTrack.ToString
-        CType(txt_vehicleWeight, TextBox).Text = common.vehicleInfo.vehicleWeight.ToString
-        CType(txt_wheelbase, TextBox).Text = common.vehicleInfo.wheelbase.ToString
+        txt_agc.Text = common.vehicleInfo.agc.ToString
+        txt_rearTrack.Text = common.vehicleInfo.rearTrack.ToString
+        txt_vehicleWeight.Text = common.vehicleInfo.vehicleWeight.ToString
+        txt_wheelbase.Text = common.vehicleInfo.wheelbase.ToString
         AddHandler txt_agc.ValueChanged, AddressOf txt_agc_ValueChanged
         AddHandler txt_rearTrack.ValueChanged, AddressOf txt_rearTrack_ValueChanged
         AddHandler txt_vehicleWeight.ValueChanged, AddressOf txt_vehicleWeight_ValueChanged

@@ -56,14 +56,14 @@ Partial Public Class LateralOpt_SummaryPanel_wide : Inherits QUASATOR_PrintableC
                     ' The result is printed with default formatting, so 1.50 shows as -1.5 and
                     ' 0.00 shows as 0.
                     If ((i = 0) And (o = 2)) Then
-                        Dim lsr1 As Double = CDbl(variableDisplay(i)(o).Text)
-                        lsr1 = lsr1 * -1
-                        variableDisplay(i)(o).Text = lsr1.ToString
+                        Dim shownCamber As Double = CDbl(variableDisplay(i)(o).Text)
+                        shownCamber = shownCamber * -1
+                        variableDisplay(i)(o).Text = shownCamber.ToString
                     End If
                     If ((i = 2) And (o = 2)) Then
-                        Dim lsr3 As Double = CDbl(variableDisplay(i)(o).Text)
-                        lsr3 = lsr3 * -1
-                        variableDisplay(i)(o).Text = lsr3.ToString
+                        Dim shownCamber As Double = CDbl(variableDisplay(i)(o).Text)
+                        shownCamber = shownCamber * -1
+                        variableDisplay(i)(o).Text = shownCamber.ToString
                     End If
                 End If
             Next
@@ -206,10 +206,10 @@ Partial Public Class LateralOpt_SummaryPanel_wide : Inherits QUASATOR_PrintableC
         RemoveHandler txt_rearTrack.ValueChanged, AddressOf txt_rearTrack_ValueChanged
         RemoveHandler txt_vehicleWeight.ValueChanged, AddressOf txt_vehicleWeight_ValueChanged
         RemoveHandler txt_wheelbase.ValueChanged, AddressOf txt_wheelbase_ValueChanged
-        CType(txt_agc, TextBox).Text = common.vehicleInfo.agc.ToString
-        CType(txt_rearTrack, TextBox).Text = common.vehicleInfo.rearTrack.ToString
-        CType(txt_vehicleWeight, TextBox).Text = common.vehicleInfo.vehicleWeight.ToString
-        CType(txt_wheelbase, TextBox).Text = common.vehicleInfo.wheelbase.ToString
+        txt_agc.Text = common.vehicleInfo.agc.ToString
+        txt_rearTrack.Text = common.vehicleInfo.rearTrack.ToString
+        txt_vehicleWeight.Text = common.vehicleInfo.vehicleWeight.ToString
+        txt_wheelbase.Text = common.vehicleInfo.wheelbase.ToString
         AddHandler txt_agc.ValueChanged, AddressOf txt_agc_ValueChanged
         AddHandler txt_rearTrack.ValueChanged, AddressOf txt_rearTrack_ValueChanged
         AddHandler txt_vehicleWeight.ValueChanged, AddressOf txt_vehicleWeight_ValueChanged
@@ -299,11 +299,10 @@ Partial Public Class LateralOpt_SummaryPanel_wide : Inherits QUASATOR_PrintableC
         Next
         Is_Infin_NaN(totalSASUSAGE)
 
-        ' WHEELBASE is read from the agc box and REARTRACK from the wheelbase box, and ZM below
-        ' uses them under those names. Double.Parse uses the current culture, so it reads back the
-        ' ToString text written just above.
-        Dim WHEELBASE As Double = Double.Parse(CType(txt_agc, TextBox).Text)
-        Dim REARTRACK As Double = Double.Parse(CType(txt_wheelbase, TextBox).Text)
+        ' Double.Parse uses the current culture, so it reads back the ToString text written just
+        ' above.
+        Dim agc As Double = Double.Parse(txt_agc.Text)
+        Dim wheelbase As Double = Double.Parse(txt_wheelbase.Text)
         'COMPUTE UG
         Dim UG As Double = (((current.slipAngle(0) + current.slipAngle(1)) / 2) - ((current.slipAngle(2) + current.slipAngle(3)) / 2)) / current.lateralAcceleration
 
@@ -312,7 +311,7 @@ Partial Public Class LateralOpt_SummaryPanel_wide : Inherits QUASATOR_PrintableC
         Is_Infin_NaN(UG)
 
         'COMPUTE ZM
-        Dim ZM As Double = (lfrZ(2) + lfrZ(3)) * (REARTRACK - WHEELBASE) - (lfrZ(0) + lfrZ(1)) * WHEELBASE
+        Dim ZM As Double = (lfrZ(2) + lfrZ(3)) * (wheelbase - agc) - (lfrZ(0) + lfrZ(1)) * agc
         ZM = ZM / 12
 
         UndersteerCoeff.Text = UG.ToString("0.00")
