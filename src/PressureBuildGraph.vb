@@ -48,13 +48,13 @@ Public Class PressureBuildGraph
     Public Overrides ReadOnly Property YAxisLabel As String
         Get
             ' Any graph type other than 0 to 3 gets an empty label.
-            If PBA_GraphType = 0 Then
+            If PBA_GraphType = PressureBuildAnalysis.GraphTypes.LatUsage_Lap Then
                 Return "Percent Lateral Usage"
-            ElseIf PBA_GraphType = 1 Then
+            ElseIf PBA_GraphType = PressureBuildAnalysis.GraphTypes.LatPressure_Lap Then
                 Return "Pressure"
-            ElseIf PBA_GraphType = 2 Then
+            ElseIf PBA_GraphType = PressureBuildAnalysis.GraphTypes.PressureGraph Then
                 Return "Pressure Build (psi)"
-            ElseIf PBA_GraphType = 3 Then
+            ElseIf PBA_GraphType = PressureBuildAnalysis.GraphTypes.DeltaLatUsageVsLap Then
                 Return "Percent Delta Lateral Usage"
             End If
             Return ""
