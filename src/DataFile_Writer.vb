@@ -420,9 +420,7 @@ Public Class DataFile_Writer
         If (Dbl <= dZero) Then
             Dbl = 0.0
             str = zForm.Substring(0, Dig + 1)
-            Dim efc As String
-            efc = Format(CType(Dbl, Object), str)
-            Return efc
+            Return Format(Dbl, str)
         End If
 
         ' E is the decimal exponent. With Dig 5, 0.012345 uses "0.0#####" giving "0.012345",

@@ -384,7 +384,6 @@ Public Class PressureBuildAnalysis
         ' Each tire starts at initPress and accumulates PressInc step by step, giving usage at ten
         ' pressures.
         Dim InitPressure(7) As Double, i As Integer
-        Dim val As Double
         For t = 0 To 7      ' 0-3 === 4-7
             i = t Mod 4
             ReDim Preserve currUsage(t)(9)       'Ensures currentUsage is correctly sized.

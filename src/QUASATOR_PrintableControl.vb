@@ -50,8 +50,6 @@ Public Class QUASATOR_PrintableControl
 
     Public Overridable Sub Print_Draw(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle) Implements TORDENEX_Printable.Print_Draw
         Try
-            Dim widePrintHack As Boolean = False
-            Dim textHack As Boolean = False
             Dim unscaledPxWidth As Double = 1.0416666666666667
             Dim unscaledPxHeight As Double = 1.0416666666666667
 
@@ -77,10 +75,6 @@ Public Class QUASATOR_PrintableControl
                     If (c.Name = "PictureBox2") Then
                         c.Location = New Point(c.Location.X + 150, c.Location.Y)
                     End If
-                End If
-
-                If (c.Text = "Chassis Inputs") Then
-                    textHack = True
                 End If
 
                 ' Rectangle.Empty marks that no control has been measured yet. A zero-size control

@@ -316,14 +316,14 @@ Partial Public Class TireGraph
     If (format.IndexOf("\cam") >= 0) And (requirements And QUASATOR_StateVarFlag.Need_Camber) Then
       If camberSingle >= 0 Then
         If inTireMode Then
-          stateStr.Add(CStr(CStr(camberVal) + " deg. Inclination"))
+          stateStr.Add(CStr(camberVal) + " deg. Inclination")
         Else
           ' Outside tire mode, the camber shown is negated when the first line's tire index is 0
           ' or 2. Other indices show the value as stored.
           If Line(0).tireIndex = 0 Or Line(0).tireIndex = 2 Then
             stateStr.Add(CStr((-CDbl(camberVal)).ToString + " deg. Camber"))
           Else
-            stateStr.Add(CStr(CStr(camberVal) + " deg. Camber"))
+            stateStr.Add(CStr(camberVal) + " deg. Camber")
           End If
         End If
       ElseIf Verbose Then
@@ -337,7 +337,7 @@ Partial Public Class TireGraph
     If (format.IndexOf("\angle") >= 0) And (requirements And QUASATOR_StateVarFlag.Need_SlipAngle) Then
 
       If slipAngleSingle >= 0 Then
-        stateStr.Add(CStr(CStr(slipAngleVal) + " deg. Slip"))
+        stateStr.Add(CStr(slipAngleVal) + " deg. Slip")
       ElseIf Verbose Then
         stateStr.Add(CStr("Multiple Slip Angles"))
       End If
@@ -345,7 +345,7 @@ Partial Public Class TireGraph
 
     If (format.IndexOf("\ratio") >= 0) And (requirements And QUASATOR_StateVarFlag.Need_SlipRatio) Then
       If slipRatioSingle >= 0 Then
-        stateStr.Add(CStr(CStr(slipRatioVal) + "% Slip"))
+        stateStr.Add(CStr(slipRatioVal) + "% Slip")
       ElseIf Verbose Then
         stateStr.Add(CStr("Multiple Slip Ratios"))
       End If
@@ -353,18 +353,18 @@ Partial Public Class TireGraph
 
     If (format.IndexOf("\fz") >= 0) And (requirements And QUASATOR_StateVarFlag.Need_Fz) Then
       If loadSingle >= 0 Then
-        stateStr.Add(CStr(CStr(LoadVal) + " lbs Fz"))
+        stateStr.Add(CStr(LoadVal) + " lbs Fz")
       ElseIf Verbose Then
         stateStr.Add(CStr("Multiple Loads"))
       End If
     End If
 
     If format.IndexOf("\speed") >= 0 Then
-      If requirements And QUASATOR_StateVarFlag.Need_Speed Then stateStr.Add(CStr(CStr(speedVal) + " MPH"))
+      If requirements And QUASATOR_StateVarFlag.Need_Speed Then stateStr.Add(CStr(speedVal) + " MPH")
     End If
 
     If format.IndexOf("\delta") >= 0 Then
-      If requirements And QUASATOR_StateVarFlag.Need_Delta_Fz Then stateStr.Add(CStr(CStr(deltaFz) + " lbs delta"))
+      If requirements And QUASATOR_StateVarFlag.Need_Delta_Fz Then stateStr.Add(CStr(deltaFz) + " lbs delta")
     End If
 
     '---------------------------------------------------------------
