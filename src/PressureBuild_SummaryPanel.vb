@@ -11,8 +11,7 @@ Partial Public Class PressureBuild_SummaryPanel
     Private components As System.ComponentModel.IContainer
 
     ''' <summary>
-    ''' This type comes from the VistaButtons library rather than Windows Forms. That assembly must
-    ''' be referenced for the panel to build or to open in the designer.
+    ''' This type comes from VistaButton.vb in this project rather than Windows Forms.
     ''' </summary>
     Friend WithEvents btn_Copy_Inputs_to_PB As VistaButtons.VistaButton
 
