@@ -25,6 +25,10 @@ Public Class PressureBuildData
         AddHandler common.events.DataChangedEvent, AddressOf Me.DataChange_Handler
     End Sub
 
+    Private Sub PressureBuildData_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        RemoveHandler common.events.DataChangedEvent, AddressOf Me.DataChange_Handler
+    End Sub
+
     ''' <summary>
     ''' Raised by common.events, including by this control's own build-table button. The order
     ''' matters: the fit is rebuilt first so Format_Fit_Coeff shows the new coefficients before the

@@ -14,6 +14,10 @@ Partial Public Class PressureBuild_SummaryPanel
         AddHandler common.events.DataChangedEvent, AddressOf DataChange_Handler
     End Sub
 
+    Private Sub PressureBuild_SummaryPanel_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        RemoveHandler common.events.DataChangedEvent, AddressOf DataChange_Handler
+    End Sub
+
 
     Dim Initialized As Boolean = False
 

@@ -273,6 +273,11 @@ Public Class VehicleModeTests
         Finally
             IO.File.Delete(file)
         End Try
+        ' Reading a template, as a session load does, first clears and disposes the pages; their
+        ' panels take no later data change.
+        GetType(QUASATOR_TireAnalysis).GetMethod("Clear", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pba, Nothing)
+        Assert.True(summary.IsDisposed)
+        common.RaiseDataChanged()
     End Sub
 
     <Fact>
