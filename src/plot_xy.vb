@@ -312,7 +312,6 @@ Public Class Plot_XY
                 firstActive += 1
             End While
             Dim curLine As QUASATOR_DataProviderInterface = graph.Line(firstActive)
-            Dim firstTireLine As TireLine = TryCast(graph.Line(0), TireLine)
             Dim maxX As Double = curLine.XMax
             Dim maxY As Double = curLine.YMax
             Dim minX As Double = curLine.XMin
