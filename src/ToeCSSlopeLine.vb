@@ -56,9 +56,9 @@ Public Class ToeCSSlopeLine
     End Function
 
     ''' <summary>
-    ''' Steps the slip angle diff by 0.0001 until the summed lateral force, held in lateralForce, is within
-    ''' 0.1 of pounds. The search stops once diff goes past 4. The toe settings add fixed offsets to
-    ''' diff.
+    ''' Steps the slip angle diff by 0.0001 until the summed lateral force, held in lateralForce, is
+    ''' within 0.1 of pounds. The search stops once diff goes past 4. The toe settings add fixed
+    ''' offsets to diff.
     ''' </summary>
     Sub FindSlipAngleForForce(pounds As Double, toe As Integer)
         Dim lateralForce As Double = 1
