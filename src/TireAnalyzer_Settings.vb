@@ -195,6 +195,7 @@ Public Class TireAnalyzer_Session
 			Dim inFileStream As FileStream = Nothing
 			Try
 				Dim BinFor As New BinaryFormatter
+				BinFor.Binder = New SessionBinder
 				inFileStream = New FileStream(FN, FileMode.Open)
 				If inFileStream Is Nothing Then
 					Return Nothing
@@ -487,6 +488,20 @@ Public Class TireAnalyzer_Session
 			End If
 			Return dlgres
 		End Function
+
+		''' <summary>
+		''' Lets a session file construct only this program's own types and the ArrayList of states;
+		''' a file naming any other type is refused.
+		''' </summary>
+		Private Class SessionBinder
+			Inherits System.Runtime.Serialization.SerializationBinder
+			Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
+				Dim own As Reflection.Assembly = GetType(SessionBinder).Assembly
+				If New Reflection.AssemblyName(assemblyName).Name = own.GetName().Name Then Return own.GetType(typeName, True)
+				If typeName = GetType(ArrayList).FullName Then Return GetType(ArrayList)
+				Throw New System.Runtime.Serialization.SerializationException("Not a session type: " & typeName)
+			End Function
+		End Class
 
 	End Class
 
