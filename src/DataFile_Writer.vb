@@ -94,7 +94,7 @@ Public Class DataFile_Writer
 
     ''' <summary>
     ''' Sets or adds KeyWd in Section. The section matches by a case-insensitive prefix. The key
-    ''' matches only a case-insensitive prefix "KeyWd = ", with spaces around "=". The key search
+    ''' matches a case-insensitive prefix "KeyWd=", as records are stored. The key search
     ''' stops at the next line starting with "[".
     ''' </summary>
     Public Sub WriteStr(ByVal Section As String, ByVal KeyWd As String, ByVal Str As String)
@@ -102,7 +102,7 @@ Public Class DataFile_Writer
         Dim line, keyrec As String
 
         found = False
-        Dim keystr As String = KeyWd & " = "
+        Dim keystr As String = KeyWd & "="
 
         ' Ln is public and is left where the search stopped.
         Ln = 0    'start at top of file
@@ -307,21 +307,22 @@ Public Class DataFile_Writer
         End If
         Try
             F.WriteLine(Format_Line(0))
+            For i = 1 To Buf.Count - 1
+                F.WriteLine(Format_Line(i))
+            Next
         Catch ex
+            ShowError("Could not write data file: " & Filename, ex)
             Exit Sub
+        Finally
+            F.Close()
         End Try
-
-        For i = 1 To Buf.Count - 1
-            F.WriteLine(Format_Line(i))
-        Next
-        F.Close()
         Buf.Clear()
     End Sub
 
     ''' <summary>
-    ''' Lines without "=" pass unchanged. The split is at the first "=" and first "!". With
-    ''' Column_Val 10, "Wid=5" becomes "Wid" padded to nine characters then "= 5", putting "=" in
-    ''' column 10.
+    ''' Lines without "=" before any "!" pass unchanged. The split is at the first "=" and first
+    ''' "!". With Column_Val 10, "Wid=5" becomes "Wid" padded to nine characters then "= 5",
+    ''' putting "=" in column 10.
     ''' </summary>
     Private Function Format_Line(ByVal Ln As Integer) As String
         Dim str, lhs, rhs As String
@@ -330,12 +331,12 @@ Public Class DataFile_Writer
 
         str = CStr(Buf(Ln))
         I1 = str.IndexOf("="c)
-        If I1 < 0 Then Return (str)
+        I2 = str.IndexOf("!"c)
+        If I1 < 0 OrElse (I2 >= 0 AndAlso I2 < I1) Then Return (str)
 
         lhs = Left(str, I1)
         If I1 < Column_Val Then lhs = lhs.PadRight(Column_Val - 1)
         lhs = lhs & "= "
-        I2 = str.IndexOf("!"c)
         If I2 < 0 Then
             rhs = Right(str, Len(str) - I1 - 1)
             lhs = lhs & rhs
