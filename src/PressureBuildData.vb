@@ -467,6 +467,7 @@ Public Class PressureBuildData
         Dim str As String = Nothing
 
         Try
+            Dim inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
             Dim strm As New IO.StreamReader(fileName)
             str = strm.ReadLine()
             ' The first line must start with the exact 15 characters "Pressure Build," that the
@@ -487,10 +488,10 @@ Public Class PressureBuildData
                 str = strm.ReadLine()
                 Dim sa = str.Split(","c)
                 PBA.Lap_Data(i) = Integer.Parse(sa(0))
-                PBA.PB_Data(0, i) = Double.Parse(sa(1))
-                PBA.PB_Data(1, i) = Double.Parse(sa(2))
-                PBA.PB_Data(2, i) = Double.Parse(sa(3))
-                PBA.PB_Data(3, i) = Double.Parse(sa(4))
+                PBA.PB_Data(0, i) = Double.Parse(sa(1), inv)
+                PBA.PB_Data(1, i) = Double.Parse(sa(2), inv)
+                PBA.PB_Data(2, i) = Double.Parse(sa(3), inv)
+                PBA.PB_Data(3, i) = Double.Parse(sa(4), inv)
             Next
             If Not UserBuildData Then
                 str = strm.ReadLine()
@@ -515,10 +516,10 @@ Public Class PressureBuildData
             For t As Integer = 0 To 3
                 str = strm.ReadLine()
                 Dim sa = str.Split(","c)
-                PBA.Fit_Coeff(t, 3) = Double.Parse(sa(1))
-                PBA.Fit_Coeff(t, 2) = Double.Parse(sa(2))
-                PBA.Fit_Coeff(t, 1) = Double.Parse(sa(3))
-                PBA.Fit_Coeff(t, 0) = Double.Parse(sa(4))
+                PBA.Fit_Coeff(t, 3) = Double.Parse(sa(1), inv)
+                PBA.Fit_Coeff(t, 2) = Double.Parse(sa(2), inv)
+                PBA.Fit_Coeff(t, 1) = Double.Parse(sa(3), inv)
+                PBA.Fit_Coeff(t, 0) = Double.Parse(sa(4), inv)
             Next
             strm.Close()
             Format_PB_Data()
@@ -561,6 +562,7 @@ Public Class PressureBuildData
     ''' </summary>
     Public Sub WriteCSV(ByVal fileName As String)
         Try
+            Dim inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
             Dim Dt As Double
             Dim strm As New IO.StreamWriter(fileName)
             ' The reader checks only the "Pressure Build," prefix. The date is never read back.
@@ -568,13 +570,13 @@ Public Class PressureBuildData
             strm.WriteLine("[Raw_Data]")
             strm.WriteLine("Lap,LF,RF,LR,RR")
             For i As Integer = 0 To 8
-                ' Numbers are written and parsed with the current culture, so a file is read back
-                ' in the same format it was written.
+                ' Numbers are written and parsed in the invariant culture, so a decimal comma
+                ' never splits a column.
                 strm.WriteLine(PBA.Lap_Data(i).ToString() + "," _
-                               + PBA.PB_Data(0, i).ToString + "," _
-                               + PBA.PB_Data(1, i).ToString + "," _
-                               + PBA.PB_Data(2, i).ToString() + "," _
-                               + PBA.PB_Data(3, i).ToString())
+                               + PBA.PB_Data(0, i).ToString(inv) + "," _
+                               + PBA.PB_Data(1, i).ToString(inv) + "," _
+                               + PBA.PB_Data(2, i).ToString(inv) + "," _
+                               + PBA.PB_Data(3, i).ToString(inv))
             Next
             ' The leading vbCrLf writes a blank line. The reader skips it when the second line is
             ' not "User Build Data".
@@ -582,10 +584,10 @@ Public Class PressureBuildData
             strm.WriteLine("Tire,X^3,X^2,X,C")
             For i As Integer = 0 To 3
                 strm.WriteLine(TireLine.tireAbbreviations(i) + "," _
-                               + PBA.Fit_Coeff(i, 3).ToString() + "," _
-                               + PBA.Fit_Coeff(i, 2).ToString() + "," _
-                               + PBA.Fit_Coeff(i, 1).ToString() + "," _
-                               + PBA.Fit_Coeff(i, 0).ToString())
+                               + PBA.Fit_Coeff(i, 3).ToString(inv) + "," _
+                               + PBA.Fit_Coeff(i, 2).ToString(inv) + "," _
+                               + PBA.Fit_Coeff(i, 1).ToString(inv) + "," _
+                               + PBA.Fit_Coeff(i, 0).ToString(inv))
             Next
             ' This section and [Curve_Fits] are output only. The reader stops after the
             ' coefficients.
@@ -595,11 +597,11 @@ Public Class PressureBuildData
             For i As Integer = 0 To 8
                 Dt = PBA.Lap_Data(i)
 
-                strm.WriteLine(Dt.ToString() + "," _
-                               + PBA.FittedValue(0, Dt).ToString + "," _
-                               + PBA.FittedValue(1, Dt).ToString + "," _
-                               + PBA.FittedValue(2, Dt).ToString + "," _
-                               + PBA.FittedValue(3, Dt).ToString)
+                strm.WriteLine(Dt.ToString(inv) + "," _
+                               + PBA.FittedValue(0, Dt).ToString(inv) + "," _
+                               + PBA.FittedValue(1, Dt).ToString(inv) + "," _
+                               + PBA.FittedValue(2, Dt).ToString(inv) + "," _
+                               + PBA.FittedValue(3, Dt).ToString(inv))
             Next
 
             strm.WriteLine(vbCrLf + "[Curve_Fits]")
@@ -607,11 +609,11 @@ Public Class PressureBuildData
 
             Dt = 5
             For i As Integer = 0 To 8
-                strm.WriteLine(Dt.ToString() + "," _
-                               + PBA.FittedValue(0, Dt).ToString + "," _
-                               + PBA.FittedValue(1, Dt).ToString + "," _
-                               + PBA.FittedValue(2, Dt).ToString + "," _
-                               + PBA.FittedValue(3, Dt).ToString)
+                strm.WriteLine(Dt.ToString(inv) + "," _
+                               + PBA.FittedValue(0, Dt).ToString(inv) + "," _
+                               + PBA.FittedValue(1, Dt).ToString(inv) + "," _
+                               + PBA.FittedValue(2, Dt).ToString(inv) + "," _
+                               + PBA.FittedValue(3, Dt).ToString(inv))
                 Dt += 5
             Next
 

@@ -319,15 +319,19 @@ Public Class QUASATOR_PrintableControl
                 End If
 
                 If TypeOf Me Is LateralOpt_SummaryPanel_wide Then
+                    ' Undoes the 10 px shift of PictureBox2 made when measuring.
                     If c.Name = "PictureBox2" Then
-                        c.Location = New Point(c.Location.X + 20, c.Location.Y + pxOffset2)
-                    Else
                         c.Location = New Point(c.Location.X + 10, c.Location.Y + pxOffset2)
+                    Else
+                        c.Location = New Point(c.Location.X, c.Location.Y + pxOffset2)
                     End If
 
                 End If
 
             Next
+            If TypeOf Me Is LateralOpt_SummaryPanel Then
+                DirectCast(Me, LateralOpt_SummaryPanel).LocationLabel1.Location = New Point(DirectCast(Me, LateralOpt_SummaryPanel).LocationLabel1.Location.X, DirectCast(Me, LateralOpt_SummaryPanel).LocationLabel1.Location.Y - 27)
+            End If
 
 
             ' Undoes the centering translation applied before the loop.

@@ -98,6 +98,16 @@ Public Class VehicleModeTests
         Return tire.Lateral(st.load(wheel), st.slipAngle(wheel), st.slipRatio(wheel), st.camber(wheel), st.speed, deltaFz, common.GlobalMu(wheel), combined)
     End Function
 
+    ''' <summary>A summary panel printed as a page prints it leaves its children where they were.</summary>
+    Private Shared Sub PrintKeepsTheLayout(panel As QUASATOR_PrintableControl)
+        Dim places = Function() panel.Controls.Cast(Of Control)().Select(Function(c) c.Location).ToArray()
+        Dim before As Point() = places()
+        Using bmp As New Bitmap(850, 1100), g As Graphics = Graphics.FromImage(bmp)
+            panel.Print_Draw(g, New Rectangle(0, 0, 850, 1100))
+        End Using
+        Assert.Equal(before, places())
+    End Sub
+
     <Fact>
     Public Sub FirstEntryShowsSinglePointSummaryFromTheModel()
         vm.NewSession()
@@ -107,6 +117,7 @@ Public Class VehicleModeTests
         Assert.NotEqual(0.0, Fy(0))
         Assert.Equal(Fy(0).ToString("0.00"), Shown(panel, "FyDisplay1"))
         Assert.Equal(Fy(3).ToString("0.00"), Shown(panel, "FyDisplay4"))
+        PrintKeepsTheLayout(panel)
         ' Zero toe: the total rear force at RR slip angle x is -(Fy LR + Fy RR), both at x.
         Dim toe As TireLine = DirectCast(Graphs(Page(tabs, "Rear Axle Toe Analysis"))(0), TireGraph).Line(0)
         Dim p As PointDouble = toe.GetPoints()(20)
@@ -234,6 +245,7 @@ Public Class VehicleModeTests
         Dim tabs As TabControl = Analysis(5)
         Dim summary As Control = DirectCast(Page(tabs, "Summary Sheet")(0).Contents, Control)
         Assert.Equal(Fy(0).ToString("0.00"), Shown(summary, "FyDisplay1"))
+        PrintKeepsTheLayout(summary.Controls.OfType(Of LateralOpt_SummaryPanel_wide)().First())
         ' Bar 0 is the LF load gain: the change of |Fy| over a 10 lb step centred on the load.
         Dim bar As QUASATOR_ParetoPoint = DirectCast(Graphs(Page(tabs, "Lateral Force Gains"))(0), Gains_PeratoGraph)(0)
         Dim st As StateVariables_Double = common.GetCurrentState()
@@ -255,6 +267,7 @@ Public Class VehicleModeTests
         ' The data page is loaded as when its tab is first shown.
         GetType(UserControl).GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pba.PB_Data_Form, {EventArgs.Empty})
         Dim file As String = Path.GetTempFileName()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Try
             For j As Integer = 0 To 8
                 pba.Lap_Data(j) = 5 * (j + 1)
@@ -262,15 +275,18 @@ Public Class VehicleModeTests
             Next
             pba.Fit_Order = 1
             pba.PBA_Setup_Data_Points()
+            ' A comma-decimal culture writes and reads the same file.
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
             pba.PB_Data_Form.WriteCSV(file)
             Dim slope As Double = pba.Fit_Coeff(2, 1)
-            pba.PB_Data(2, 4) = 0
+            pba.PB_Data(2, 3) = 0
             pba.Fit_Coeff(2, 1) = 0
             pba.PB_Data_Form.ReadCSV(file)
-            Assert.Equal(3.0, pba.PB_Data(2, 4))
+            Assert.Equal(2.5, pba.PB_Data(2, 3))
             Assert.Equal(0.1, slope, 9)
             Assert.Equal(slope, pba.Fit_Coeff(2, 1), 9)
         Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
             IO.File.Delete(file)
         End Try
         ' Reading a template, as a session load does, first clears and disposes the pages; their
