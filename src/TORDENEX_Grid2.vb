@@ -117,6 +117,13 @@ Partial Public Class TORDENEX_Grid2
             Return grid
         End Get
         Set(ByVal Value As Size)
+            ' Joins reaching past the new dimensions are undone, as layout would index past them.
+            For x As Integer = 0 To _columns - 1
+                For y As Integer = 0 To _rows - 1
+                    Dim J As TORDENEX_Grid2Joint = Joint(x, y)
+                    If J IsNot Nothing AndAlso (J.rootx + J.width >= Value.Width OrElse J.rooty + J.height >= Value.Height) Then UnjoinCell(x, y)
+                Next
+            Next
             ' Must run before the fields change, since the reordering reads the old column count.
             If _columns <> Value.Width Then AdjustColumns(Value.Width)
             _columns = Value.Width
@@ -171,9 +178,10 @@ Partial Public Class TORDENEX_Grid2
 
     ''' <summary>
     ''' Reorders the flat slot array for a new column count. Growing takes the extra cells from
-    ''' slots past rows * columns, which the indexer creates if absent: going from 2 x 2 to 3
-    ''' columns gives order {0, 1, 4, 2, 3, 5}. Shrinking moves the removed columns' slots to the
-    ''' end: going from 3 columns to 2 over 2 rows gives {0, 1, 3, 4, 2, 5}.
+    ''' slots past rows * columns, which the indexer creates if absent, and keeps any left over at
+    ''' the end: going from 2 x 2 to 3 columns gives order {0, 1, 4, 2, 3, 5}. Shrinking moves the
+    ''' removed columns' slots to the end: going from 3 columns to 2 over 2 rows gives
+    ''' {0, 1, 3, 4, 2, 5}.
     ''' </summary>
     Private Sub AdjustColumns(ByVal newColumns As Integer)
         If _slots Is Nothing Then Exit Sub
@@ -192,6 +200,9 @@ Partial Public Class TORDENEX_Grid2
                         lostIdx += 1
                     End If
                 Next
+            Next
+            For i As Integer = lostIdx To _slots.Length - 1
+                lostSlots.Add(_slots(i))
             Next
             newSlots.AddRange(lostSlots)
             _slots = CType(newSlots.ToArray(GetType(TORDENEX_Grid2Slot)), TORDENEX_Grid2Slot())
@@ -525,8 +536,8 @@ Partial Public Class TORDENEX_Grid2
     End Sub
 
     Public Sub DeleteSelection(ByVal clickedItem As TORDENEX_Grid2Slot)
-        For Each item As TORDENEX_Grid2Slot In selection
-            DeleteItem(item)
+        For Each item As Object In selection
+            If TypeOf item Is TORDENEX_Grid2Slot Then DeleteItem(item)
         Next
     End Sub
 
@@ -542,9 +553,9 @@ Partial Public Class TORDENEX_Grid2
         Dim srcGrid As TORDENEX_Grid2 = CType(src.Parent, TORDENEX_Grid2)
         Dim dstSlot As Integer = Array.IndexOf(_slots, dst)
         If dstSlot < 0 Then Exit Sub
-        ' Both are deselected before moving so neither keeps a selection entry here.
+        ' Both are deselected before moving so neither keeps a selection entry in its grid.
         Me.Deselect(dst)
-        Me.Deselect(src)
+        srcGrid.Deselect(src)
         If srcGrid Is Me Then
             Dim srcSlot As Integer = Array.IndexOf(_slots, src)
             If srcSlot < 0 Then Exit Sub
@@ -886,7 +897,8 @@ Partial Public Class TORDENEX_Grid2
         Dim slotCount As Integer = br.ReadInt32
         CheckCount(br, slotCount, 4)
         ' Resetting makes Slots(i) create fresh slots with event handlers before each one reads
-        ' its data.
+        ' its data. The selection is cleared first, as it would hold the discarded slots.
+        ClearSelection()
         _slots = Nothing
         For i As Integer = 0 To slotCount - 1
             ' The stored slot index is skipped; slots are restored in stream order.

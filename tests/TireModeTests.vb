@@ -218,9 +218,51 @@ Public Class TireModeTests
         Dim slot As TORDENEX_Grid2Slot = DirectCast(vis.Parent, TORDENEX_Grid2Slot)
         Dim deleted As Boolean = False
         AddHandler vis.Deleted, Sub(g) deleted = True
-        DirectCast(slot.Parent, TORDENEX_Grid2).DeleteItem(slot)
+        Dim grid As TORDENEX_Grid2 = DirectCast(slot.Parent, TORDENEX_Grid2)
+        ' Delete Graph removes the selection first; here the grid itself is selected.
+        grid.SelectGrid()
+        grid.DeleteSelection(slot)
+        grid.DeleteItem(slot)
         Assert.True(deleted)
         Assert.Null(slot.ContextMenu)
+    End Sub
+
+    Private Shared Function Selection(grid As TORDENEX_Grid2) As ArrayList
+        Return DirectCast(GetType(TORDENEX_Grid2).GetField("selection", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(grid), ArrayList)
+    End Function
+
+    <Fact>
+    Public Sub GridSizeChangesKeepTheCellsAndUndoJoinsThatNoLongerFit()
+        Dim grid As TORDENEX_Grid2 = tm.AddResultsPage("Sizes").GridObject
+        grid.GridDimensions = New Size(3, 2)
+        Dim vis As New QUASATOR_GraphVisualization(Define(0, 0))
+        grid.GetPanel(2, 1).Contents = vis
+        grid.GridDimensions = New Size(1, 2)
+        grid.GridDimensions = New Size(2, 2)
+        Assert.Contains(Enumerable.Range(0, grid.slotLength), Function(i) grid(i).Contents Is vis)
+        ' A join reaching into the last column, which then goes.
+        grid.JoinCells(0, 1, 1, 1)
+        grid.GridDimensions = New Size(1, 2)
+        Assert.Equal(2, grid.Controls.Count)
+    End Sub
+
+    <Fact>
+    Public Sub SelectionKeepsNoSlotThatLeftTheGrid()
+        Dim a As TORDENEX_Grid2 = tm.AddResultsPage("From").GridObject
+        Dim b As TORDENEX_Grid2 = tm.AddResultsPage("To").GridObject
+        Dim moved As TORDENEX_Grid2Slot = a.GetPanel(1, 0)
+        a.TrySelect(moved, Keys.None)
+        ' Dropped on a cell of another page.
+        b.SwapSlot(moved, b.GetPanel(0, 0))
+        Assert.Empty(Selection(a))
+        ' A layout read anew replaces the selected slot.
+        b.TrySelect(moved, Keys.None)
+        Using ms As New MemoryStream
+            b.Write(New BinaryWriter(ms), Nothing)
+            ms.Position = 0
+            b.Read(New BinaryReader(ms), Nothing)
+        End Using
+        Assert.Empty(Selection(b))
     End Sub
 
     <Fact>
