@@ -661,6 +661,7 @@ Public Class DOEToolParentForm
             ' Without a loaded experiment nothing is written after the file is created, so the
             ' file stays empty.
             If FileLocation = vbNullString Then
+                FileClose(myNum)
                 Exit Sub
             End If
 
@@ -868,50 +869,55 @@ Public Class DOEToolParentForm
         Dim j As Integer
         Dim k As Integer
         Dim vect() As String = LineInput(myNum).Split("~")
-        For j = 0 To 24
-            vals(j) = vect(j)
-        Next
+        ' SavePref writes the 25-value lines only once the main tab was entered; without them this
+        ' line already holds the pareto flag.
+        If vect.Length > 1 Then
+            For j = 0 To 24
+                vals(j) = vect(j)
+            Next
 
-        vect = LineInput(myNum).Split("~")
-        For j = 0 To 24
-            practs(j) = vect(j)
-        Next
+            vect = LineInput(myNum).Split("~")
+            For j = 0 To 24
+                practs(j) = vect(j)
+            Next
 
-        OneChecked = Boolean.Parse(LineInput(myNum))
-        vect = LineInput(myNum).Split("~")
-        For j = 0 To 24
-            Ones(j) = vect(j)
-        Next
+            OneChecked = Boolean.Parse(LineInput(myNum))
+            vect = LineInput(myNum).Split("~")
+            For j = 0 To 24
+                Ones(j) = vect(j)
+            Next
 
-        TwoChecked = Boolean.Parse(LineInput(myNum))
-        vect = LineInput(myNum).Split("~")
-        For j = 0 To 24
-            Twos(j) = vect(j)
-        Next
+            TwoChecked = Boolean.Parse(LineInput(myNum))
+            vect = LineInput(myNum).Split("~")
+            For j = 0 To 24
+                Twos(j) = vect(j)
+            Next
 
-        ThreeChecked = Boolean.Parse(LineInput(myNum))
-        vect = LineInput(myNum).Split("~")
-        For j = 0 To 24
-            Threes(j) = vect(j)
-        Next
+            ThreeChecked = Boolean.Parse(LineInput(myNum))
+            vect = LineInput(myNum).Split("~")
+            For j = 0 To 24
+                Threes(j) = vect(j)
+            Next
 
-        FourChecked = Boolean.Parse(LineInput(myNum))
-        vect = LineInput(myNum).Split("~")
-        For j = 0 To 24
-            Fours(j) = vect(j)
-        Next
+            FourChecked = Boolean.Parse(LineInput(myNum))
+            vect = LineInput(myNum).Split("~")
+            For j = 0 To 24
+                Fours(j) = vect(j)
+            Next
 
-        FiveChecked = Boolean.Parse(LineInput(myNum))
-        vect = LineInput(myNum).Split("~")
-        For j = 0 To 24
-            Fives(j) = vect(j)
-        Next
+            FiveChecked = Boolean.Parse(LineInput(myNum))
+            vect = LineInput(myNum).Split("~")
+            For j = 0 To 24
+                Fives(j) = vect(j)
+            Next
 
-        FactorIndex = Integer.Parse(LineInput(myNum))
-        ResponseIndex = Integer.Parse(LineInput(myNum))
-        NumberPoints = Integer.Parse(LineInput(myNum))
+            FactorIndex = Integer.Parse(LineInput(myNum))
+            ResponseIndex = Integer.Parse(LineInput(myNum))
+            NumberPoints = Integer.Parse(LineInput(myNum))
+            vect = LineInput(myNum).Split("~")
+        End If
 
-        ParetosEntered = Boolean.Parse(LineInput(myNum))
+        ParetosEntered = Boolean.Parse(vect(0))
         Dim i As Integer
 
         If ParetosEntered Then
@@ -1063,7 +1069,7 @@ Public Class DOEToolParentForm
         End Try
 
         FileClose(myNum)
-
+        Return True
     End Function
 
     ''' <summary>

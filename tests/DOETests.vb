@@ -21,6 +21,14 @@ Public Class DOETests
         Public Shared Function Counts() As Integer()
             Return {ResponseCount, Responses.Count, Constants.Count}
         End Function
+
+        Public Shared Function SaveAndLoadPrefs(file As String, experiment As String) As Boolean
+            PreferenceFile = file
+            FileLocation = experiment
+            MainEntered = False
+            SavePref()
+            Return experiment Is Nothing OrElse LoadPref()
+        End Function
     End Class
 
     Private Shared ReadOnly Sample As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "sample.dtp")
@@ -53,6 +61,20 @@ Public Class DOETests
         Try
             File.WriteAllLines(tmp, lines.Take(Array.IndexOf(lines, "%ResponseInformationBlock")))
             Assert.False(DOEForm.Open(tmp))
+        Finally
+            File.Delete(tmp)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PreferencesSavedBeforeTheMainTabReadBack()
+        Dim tmp = Path.GetTempFileName()
+        Try
+            ' With no experiment the file is left empty, and closed.
+            Assert.True(DOEForm.SaveAndLoadPrefs(tmp, Nothing))
+            File.Open(tmp, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
+            Assert.True(DOEForm.Open(Sample))
+            Assert.True(DOEForm.SaveAndLoadPrefs(tmp, Sample))
         Finally
             File.Delete(tmp)
         End Try
