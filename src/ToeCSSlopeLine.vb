@@ -80,7 +80,8 @@ Public Class ToeCSSlopeLine
         Dim backTire As TA_Tire = Parent.CommonDataObject.GetTire(CommonData._Rear)
         Dim backFunc As TA_Tire.TireCalculation = backTire.GetTireCalculationFunction(QUASATOR_YAxisType.Lateral)
         Dim frontMu As Double = sourceGraph.CommonDataObject.GlobalMu(CommonData._Front)
-        Dim frontFunc As TA_Tire.TireCalculation = backTire.GetTireCalculationFunction(QUASATOR_YAxisType.Lateral)
+        Dim frontTire As TA_Tire = Parent.CommonDataObject.GetTire(CommonData._Front)
+        Dim frontFunc As TA_Tire.TireCalculation = frontTire.GetTireCalculationFunction(QUASATOR_YAxisType.Lateral)
 
         Do Until Math.Abs(pounds - lateralForce) <= 0.1
             If pounds - lateralForce < 0 Then
@@ -94,19 +95,19 @@ Public Class ToeCSSlopeLine
 
             Select Case toe
                 Case 1
-                    lateralForce = (backFunc(frontLoad, diff, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                    lateralForce = (frontFunc(frontLoad, diff, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                     Exit Select
                 Case 2
-                    lateralForce = (backFunc(frontLoad, diff + 0.264, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                    lateralForce = (frontFunc(frontLoad, diff + 0.264, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                     Exit Select
                 Case 3
-                    lateralForce = (backFunc(frontLoad, diff + 0.561, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                    lateralForce = (frontFunc(frontLoad, diff + 0.561, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                     Exit Select
                 Case 4
-                    lateralForce = (backFunc(frontLoad, diff - 0.264, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                    lateralForce = (frontFunc(frontLoad, diff - 0.264, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                     Exit Select
                 Case 5
-                    lateralForce = (backFunc(frontLoad, diff - 0.561, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                    lateralForce = (frontFunc(frontLoad, diff - 0.561, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                     Exit Select
                 Case Else
                     Exit Do
@@ -118,24 +119,24 @@ Public Class ToeCSSlopeLine
         Dim csHigher As Double
         Select Case toe
             Case 1
-                csLower = (backFunc(frontLoad, diff - 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
-                csHigher = (backFunc(frontLoad, diff + 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                csLower = (frontFunc(frontLoad, diff - 0.1, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                csHigher = (frontFunc(frontLoad, diff + 0.1, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                 Exit Select
             Case 2
-                csLower = (backFunc(frontLoad, diff + 0.264 - 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
-                csHigher = (backFunc(frontLoad, diff + 0.264 + 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                csLower = (frontFunc(frontLoad, diff + 0.264 - 0.1, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                csHigher = (frontFunc(frontLoad, diff + 0.264 + 0.1, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                 Exit Select
             Case 3
-                csLower = (backFunc(frontLoad, diff + 0.561 - 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
-                csHigher = (backFunc(frontLoad, diff + 0.561 + 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                csLower = (frontFunc(frontLoad, diff + 0.561 - 0.1, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                csHigher = (frontFunc(frontLoad, diff + 0.561 + 0.1, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                 Exit Select
             Case 4
-                csLower = (backFunc(frontLoad, diff - 0.264 - 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
-                csHigher = (backFunc(frontLoad, diff - 0.264 + 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                csLower = (frontFunc(frontLoad, diff - 0.264 - 0.1, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                csHigher = (frontFunc(frontLoad, diff - 0.264 + 0.1, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                 Exit Select
             Case 5
-                csLower = (backFunc(frontLoad, diff - 0.561 - 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
-                csHigher = (backFunc(frontLoad, diff - 0.561 + 0.1, frontSr, frontC, v, omega, frontMu, True) + frontFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                csLower = (frontFunc(frontLoad, diff - 0.561 - 0.1, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
+                csHigher = (frontFunc(frontLoad, diff - 0.561 + 0.1, frontSr, frontC, v, omega, frontMu, True) + backFunc(backLoad, frontSa, backSr, backC, v, omega, backMu, True))
                 Exit Select
         End Select
 
