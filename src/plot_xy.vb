@@ -2475,7 +2475,7 @@ Public Class Plot_XY
     End Sub
     ''' <summary>
     ''' When not printing, this stores the arguments in the slot for tireIndex 0-3 and starts
-    ''' that tire's thread unless one is Running, then returns an empty GraphDisplayInfo at
+    ''' that tire's thread unless one is still alive, then returns an empty GraphDisplayInfo at
     ''' once. Any other tireIndex does nothing. When printing, it draws synchronously on the
     ''' given Graphics and returns the layout. isContour is not read.
     ''' </summary>
@@ -2493,7 +2493,7 @@ Public Class Plot_XY
                     If contourThread1 Is Nothing Then
                         contourThread1 = New System.Threading.Thread(AddressOf contourGraphThread1)
                         contourThread1.Start()
-                    ElseIf contourThread1.ThreadState <> Threading.ThreadState.Running Then
+                    ElseIf Not contourThread1.IsAlive Then
                         contourThread1 = New System.Threading.Thread(AddressOf contourGraphThread1)
                         contourThread1.Start()
                     End If
@@ -2512,7 +2512,7 @@ Public Class Plot_XY
                     If contourThread2 Is Nothing Then
                         contourThread2 = New System.Threading.Thread(AddressOf contourGraphThread2)
                         contourThread2.Start()
-                    ElseIf contourThread2.ThreadState <> Threading.ThreadState.Running Then
+                    ElseIf Not contourThread2.IsAlive Then
                         contourThread2 = New System.Threading.Thread(AddressOf contourGraphThread2)
                         contourThread2.Start()
                     End If
@@ -2529,7 +2529,7 @@ Public Class Plot_XY
                     If contourThread3 Is Nothing Then
                         contourThread3 = New System.Threading.Thread(AddressOf contourGraphThread3)
                         contourThread3.Start()
-                    ElseIf contourThread3.ThreadState <> Threading.ThreadState.Running Then
+                    ElseIf Not contourThread3.IsAlive Then
                         contourThread3 = New System.Threading.Thread(AddressOf contourGraphThread3)
                         contourThread3.Start()
                     End If
@@ -2545,7 +2545,7 @@ Public Class Plot_XY
                     If contourThread4 Is Nothing Then
                         contourThread4 = New System.Threading.Thread(AddressOf contourGraphThread4)
                         contourThread4.Start()
-                    ElseIf contourThread4.ThreadState <> Threading.ThreadState.Running Then
+                    ElseIf Not contourThread4.IsAlive Then
                         contourThread4 = New System.Threading.Thread(AddressOf contourGraphThread4)
                         contourThread4.Start()
                     End If
