@@ -98,7 +98,7 @@ Public Class VehicleModeTests
         Return tire.Lateral(st.load(wheel), st.slipAngle(wheel), st.slipRatio(wheel), st.camber(wheel), st.speed, deltaFz, common.GlobalMu(wheel), combined)
     End Function
 
-    ''' <summary>A summary panel printed as a page prints it leaves its children where they were.</summary>
+    ''' <summary>Printing a summary panel, as its page's print does, leaves its children where they were.</summary>
     Private Shared Sub PrintKeepsTheLayout(panel As QUASATOR_PrintableControl)
         Dim places = Function() panel.Controls.Cast(Of Control)().Select(Function(c) c.Location).ToArray()
         Dim before As Point() = places()
